@@ -9,12 +9,6 @@ Partial Public Class mFrmOracleTableUP64
 
 #Region "列挙型"
 
-    Private Enum Enum顧客_売掛残_備考２
-        作成済
-        作成
-        失敗
-    End Enum
-
     Public Structure 項目
         Dim mstrName As String
         Dim mintLevel As Integer

@@ -86,7 +86,7 @@ Partial Public Class mFrmOracleTableUP64
         Me.Text = " "
 
         CntHP.mcntHP_NAME(0) = "OracleTableアップデート64"
-        CntHP.mcntHP_NAME(1) = gstrName
+        CntHP.mcntHP_NAME(1) = gstrIni名称
         CntHP.mcntHP_NAME(2) = gstrVER
         CntHP.mcntHP_NAME(3) = "店舗番号:"
         ' The "####0" format always shows at least one digit, so 0 shows as "0" and 12 as "12".

@@ -227,6 +227,12 @@ Partial Public Class mFrmOracleTableUP64
     '   処理区分表示ラベル
     Dim mlbl処理区分 As New Label
 
+    '   データベース
+    Dim mcnnMate As Oracle.DataAccess.Client.OracleConnection
+    Dim mcmdMate As New Oracle.DataAccess.Client.OracleCommand
+    Dim drdMate As Oracle.DataAccess.Client.OracleDataReader
+    Dim mtrnOracle As Oracle.DataAccess.Client.OracleTransaction
+
 #End Region
 
 End Class
