@@ -137,9 +137,7 @@ Partial Public Class mFrmOracleTableUP64
                 Fnc石丸追加 = False
             End If
         Else
-            ' On TR failure the result goes to lblSelreno, and lblTalrarix is left reading
-            ' "Go_T".
-            Me.lblSelreno.Text = "ＮＧ_T"
+            Me.lblTalrarix.Text = "ＮＧ_T"
             Fnc石丸追加 = False
         End If
 

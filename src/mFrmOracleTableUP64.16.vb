@@ -327,7 +327,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
         Else
-            gobjCommDB.psbログ出力(gstrPGMID & "商品変更履歴処理に失敗しました。")
+            gobjCommDB.psbログ出力(gstrPGMID & "品番_サイズパターン処理に失敗しました。")
         End If
 
     End Sub

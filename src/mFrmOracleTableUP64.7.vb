@@ -383,7 +383,7 @@ Partial Public Class mFrmOracleTableUP64
             If FncHTTZM_SEQ_Create() Then
                 lblHTTZMSEQ.Text = "ＯＫ"
                 mtrnOracle.Commit()
-                gobjCommDB.psbログ出力(gstrPGMID & " , 受注明細(JYTUSEQ_999)をSEQUENCEにOK")
+                gobjCommDB.psbログ出力(gstrPGMID & " , 入出荷(HTTZM_999)をSEQUENCEにOK")
             Else
                 lblHTTZMSEQ.Text = "ＮＧ"
                 blnRtn = False
@@ -432,7 +432,7 @@ Partial Public Class mFrmOracleTableUP64
             If FncHTTZM_Table_Create() Then
                 lblHTTZM.Text = "ＯＫ"
                 mtrnOracle.Commit()
-                gobjCommDB.psbログ出力(gstrPGMID & " , 受注明細(JYTZM)TABLEを新規OK")
+                gobjCommDB.psbログ出力(gstrPGMID & " , 入出荷(HTTZM)TABLEを新規OK")
             Else
                 lblHTTZM.Text = "ＮＧ"
                 blnRtn = False

@@ -593,7 +593,7 @@ Partial Public Class mFrmOracleTableUP64
 
         Catch ex As Exception
 
-            lblTAGTR_Tenpo.Text = "HINBAN　テーブルエラーです。"
+            lblHINBANTRGTR_30.Text = "HINBAN　テーブルエラーです。"
 
             blnRtn = False
 

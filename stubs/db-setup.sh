@@ -5,7 +5,7 @@
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 read -r ver name _ < <(pg_lsclusters -h | head -n 1)
-pg_ctlcluster "$ver" "$name" start 2>/dev/null || pg_ctlcluster "$ver" "$name" status >/dev/null
+pg_ctlcluster "$ver" "$name" status >/dev/null 2>&1 || pg_ctlcluster "$ver" "$name" start
 sql() { runuser -u postgres -- psql -q -v ON_ERROR_STOP=1 "$@"; }
 sql -c "DO \$\$ BEGIN IF NOT EXISTS (SELECT 1 FROM pg_roles WHERE rolname = 'mate') THEN CREATE ROLE mate LOGIN CREATEDB PASSWORD 'mate'; END IF; END \$\$;"
 sql -c "DROP DATABASE IF EXISTS mate WITH (FORCE)" -c "DROP DATABASE IF EXISTS mate_seed WITH (FORCE)"
