@@ -19,7 +19,7 @@ Namespace cntFkeyPanel
 
         Public Sub New()
             For intKey As Integer = 1 To 12
-                mbtnKey(intKey) = New Button With {.Name = "btnF" & intKey, .TabStop = False, .Tag = intKey,
+                mbtnKey(intKey) = New Button With {.Name = "btnF" & intKey,
                     .Location = New Point(4 + (intKey - 1) * 84, 4), .Size = New Size(80, 56)}
                 AddHandler mbtnKey(intKey).Click, AddressOf btnKey_Click
                 Controls.Add(mbtnKey(intKey))
@@ -57,7 +57,7 @@ Namespace cntFkeyPanel
         End Sub
 
         Private Sub btnKey_Click(sender As Object, e As EventArgs)
-            cntFkey_Down_Chk(CInt(DirectCast(sender, Button).Tag))
+            cntFkey_Down_Chk(Array.IndexOf(mbtnKey, sender))
         End Sub
     End Class
 
