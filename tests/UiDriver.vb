@@ -41,7 +41,7 @@ Module UiDriver
             Case "key", "keydown", "keyup"
                 ' A key on the window, sent through its own key handlers, which may open a dialog and wait in it.
                 If Not blnIdle AndAlso Not (strWords(0) = "keyup" AndAlso frmMain IsNot Nothing) Then Exit Sub
-                Dim keyData As Keys = CType([Enum].Parse(GetType(Keys), strArg.Replace("+", ",")), Keys)
+                Dim keyData As Keys = CType([Enum].Parse(GetType(Keys), strArg), Keys)
                 Dim strHandler As String = If(strWords(0) = "keyup", "OnKeyUp", "OnKeyDown")
                 mblnBusy = True
                 frmMain.BeginInvoke(New MethodInvoker(
