@@ -100,7 +100,7 @@ Namespace Oracle.DataAccess.Client
         End Function
 
         ''' <summary>Rewrites the Oracle dialect of this program's statements into PostgreSQL's.</summary>
-        Public Shared Function ToPostgres(ByVal strSQL As String) As String
+        Private Shared Function ToPostgres(ByVal strSQL As String) As String
             Const opt As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
             Dim s As String = strSQL.Trim()
             s = Regex.Replace(s, "\bVARCHAR2\b", "VARCHAR", opt)

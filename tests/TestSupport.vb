@@ -24,19 +24,26 @@ Module TestSupport
 
     ''' <summary>The shipped settings, as the program reads them.</summary>
     Friend Function ShippedSettings() As XmlIniData
-        Using reader As New StreamReader(Path.Combine(mstrDir, "初期設定.template.xml"))
-            Return CType(serializer.Deserialize(reader), XmlIniData)
-        End Using
+        Return LoadSettings(Path.Combine(mstrDir, "初期設定.template.xml"))
     End Function
 
     Friend Function ReadSettings() As XmlIniData
-        Using reader As New StreamReader(IniFile)
+        Return LoadSettings(IniFile)
+    End Function
+
+    Private Function LoadSettings(ByVal strFile As String) As XmlIniData
+        Using reader As New StreamReader(strFile)
             Return CType(serializer.Deserialize(reader), XmlIniData)
         End Using
     End Function
 
+    ''' <summary>The shipped connection, pointed at another database of the same server.</summary>
+    Private Function ConnectionTo(ByVal strDatabase As String) As String
+        Return Regex.Replace(ShippedSettings().Xmlオラクル, "/\w+$", "/" & strDatabase)
+    End Function
+
     Private Function Connect(ByVal strDatabase As String) As OracleConnection
-        Dim cnn As New OracleConnection(Regex.Replace(ShippedSettings().Xmlオラクル, "/\w+$", "/" & strDatabase))
+        Dim cnn As New OracleConnection(ConnectionTo(strDatabase))
         cnn.Open()
         Return cnn
     End Function
@@ -59,7 +66,7 @@ Module TestSupport
     ''' <summary>Writes the settings file from the shipped one, pointed at the test database and a new log folder; returns that folder.</summary>
     Friend Function WriteSettings(ByVal change As Action(Of XmlIniData)) As String
         Dim ini As XmlIniData = ShippedSettings()
-        ini.Xmlオラクル = Regex.Replace(ini.Xmlオラクル, "/\w+$", "/" & TestDb)
+        ini.Xmlオラクル = ConnectionTo(TestDb)
         ini.XmlLOG_PATH = Path.Combine(Path.GetTempPath(), "OracleTableUP64-" & Guid.NewGuid().ToString("N"))
         change(ini)
         Using writer As New StreamWriter(IniFile)
