@@ -35,6 +35,20 @@ Public Class OperatorTests
     End Sub
 
     <Fact>
+    Public Sub HomeOpensTheListOnceItHasBeenUsed()
+        FreshDatabase()
+        WriteSettings(Sub(ini) Return)
+
+        ' Home at the start does nothing; after F13 it opens the operator list again.
+        Dim strOut As String = RunWindow("key Home", "keydown ShiftKey", "key F1, Shift", "pick 3", "keyup ShiftKey", "key Home", "pick 1",
+                                         "print header", "key F1")
+
+        Assert.Equal({"1,2,3", "1,2,3"}, Printed(strOut, "list"))
+        Assert.EndsWith("担当者:|00001|山田　太郎", Printed(strOut, "header").Single())
+        Assert.Equal("1", ReadSettings().Xml担当者)
+    End Sub
+
+    <Fact>
     Public Sub AnUnknownStartupOperatorOpensTheList()
         FreshDatabase()
         WriteSettings(Sub(ini) ini.Xml担当者 = "99")
