@@ -49,7 +49,7 @@ Namespace cntFkeyPanel
                 End With
             Next
             ' .NET makes the panel the window's active control even with TabStop False; Mono does not look inside it.
-            If ParentForm IsNot Nothing AndAlso ParentForm.ActiveControl Is Nothing Then ParentForm.ActiveControl = Me
+            If ParentForm.ActiveControl Is Nothing Then ParentForm.ActiveControl = Me
         End Sub
 
         ''' <summary>A key pressed: F1-F12 on the shifted page stand for slots 13-24. Only an enabled slot raises cntFkey_Down.</summary>
