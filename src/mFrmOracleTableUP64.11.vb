@@ -140,7 +140,7 @@ Partial Public Class mFrmOracleTableUP64
         Dim bolSet As Boolean = True
         Dim strSQL As String
 
-        strSQL = "ALTER TABLE URTZT ADD (SENDFLAG  NUMBER(2.0) DEFAULT 0 ) " & vbNewLine
+        strSQL = "ALTER TABLE URTZT ADD (SENDFLAG  NUMBER(2,0) DEFAULT 0 ) " & vbNewLine
 
         If FncSQL_write_Exec(strSQL) = True Then
 

@@ -477,7 +477,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' ALTER TABLE is DDL, which Oracle commits implicitly, so a table already changed
             ' stays changed whatever happens to the transaction.
-            strSQL = "ALTER TABLE " & A_TABLE & " MODIFY (KISETU  NUMBER(04.0) ) " & ControlChars.CrLf
+            strSQL = "ALTER TABLE " & A_TABLE & " MODIFY (KISETU  NUMBER(04,0) ) " & ControlChars.CrLf
 
             If FncSQL_write_Exec(strSQL) = True Then
 

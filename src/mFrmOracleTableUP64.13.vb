@@ -650,7 +650,7 @@ Partial Public Class mFrmOracleTableUP64
     End Function
     Private Function FncTOKBI_TAISYO_Add() As Boolean
         Dim blnRes As Boolean = True
-        Dim SQL As String = "ALTER TABLE TOKBI ADD (TAISYO  NUMBER(1.0) DEFAULT 0 ) " & vbCrLf
+        Dim SQL As String = "ALTER TABLE TOKBI ADD (TAISYO  NUMBER(1,0) DEFAULT 0 ) " & vbCrLf
         If FncSQL_write_Exec(SQL) = True Then
 
 

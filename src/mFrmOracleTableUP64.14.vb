@@ -150,9 +150,9 @@ Partial Public Class mFrmOracleTableUP64
 
         FncTalrarix_TR_ADD_SUB = True
 
-        ' Only URTZM.CLASS is probed. It is also the first column added below, so once that ALTER
-        ' has succeeded, later runs treat all six tables as done and never retry the rest.
-        Dim strSQL As String = " SELECT CLASS FROM URTZM WHERE ROWNUM = 1 "
+        ' SIPRM.CLASS is probed, the last column added below, so a run that stopped part way is
+        ' taken up again by the next.
+        Dim strSQL As String = " SELECT CLASS FROM SIPRM WHERE ROWNUM = 1 "
 
         Try
 
@@ -198,33 +198,33 @@ Partial Public Class mFrmOracleTableUP64
 
         ' Each ALTER runs only if the previous one succeeded. The first failure returns False and
         ' skips the remaining tables. Oracle commits each ALTER on its own, so columns added
-        ' before the failure stay in place.
+        ' before the failure stay in place, and a table that has CLASS already is skipped.
         strSQL = "ALTER TABLE URTZM  " & _
                     "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _
                      vbCrLf
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("URTZM", "CLASS") OrElse FncSQL_write_Exec(strSQL) = True Then
 
             ' DEFAULT 0 makes existing rows read 0 rather than NULL. NUMBER(04,0) holds -9999 to
             ' 9999.
             strSQL = "ALTER TABLE URPRM  " & _
                     "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _
                      vbCrLf
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("URPRM", "CLASS") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL = "ALTER TABLE IDOTZ  " & _
                     "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _
                      vbCrLf
-                If FncSQL_write_Exec(strSQL) = True Then
+                If FncCheckColumn("IDOTZ", "CLASS") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                     strSQL = "ALTER TABLE IDOPR  " & _
                     "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _
                      vbCrLf
-                    If FncSQL_write_Exec(strSQL) = True Then
+                    If FncCheckColumn("IDOPR", "CLASS") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                         strSQL = "ALTER TABLE SITZM  " & _
                                 "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _
                                  vbCrLf
-                        If FncSQL_write_Exec(strSQL) = True Then
+                        If FncCheckColumn("SITZM", "CLASS") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                             strSQL = "ALTER TABLE SIPRM  " & _
                                 "ADD   ( CLASS  NUMBER(04,0) DEFAULT 0 )  " & _

@@ -211,16 +211,16 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc顧客_売掛残_備考２追加() As Boolean
         Fnc顧客_売掛残_備考２追加 = True
 
-        ' Starts as 作成済, so the label reads Pass only when all four columns already exist. Each
-        ' attempted ADD overwrites w_result, so the label shows the outcome of the last column
-        ' attempted, not the worst one.
+        ' Starts as 作成済, so the label reads Pass only when all four columns already exist. A
+        ' failed ADD is not overwritten by a later one that succeeds, so the label shows the worst
+        ' outcome.
         Dim w_result As Enum顧客_売掛残_備考２ = Enum顧客_売掛残_備考２.作成済
 
         ' KMF and SKMF receive the same two columns. Each column is checked on its own, so a
         ' re-run adds only what is still absent.
         If FncCheckColumn("KMF", "URIZAN") = False Then
             If FncSQL_write_Exec("ALTER TABLE KMF  ADD    ( URIZAN NUMBER(9,0) DEFAULT 0 ) ") = True Then
-                w_result = Enum顧客_売掛残_備考２.作成
+                If w_result <> Enum顧客_売掛残_備考２.失敗 Then w_result = Enum顧客_売掛残_備考２.作成
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客ＭＦ　売掛残をTABLEに追加OK")
             Else
                 w_result = Enum顧客_売掛残_備考２.失敗
@@ -230,7 +230,7 @@ Partial Public Class mFrmOracleTableUP64
 
         If FncCheckColumn("KMF", "MEMO2") = False Then
             If FncSQL_write_Exec("ALTER TABLE KMF  ADD    ( MEMO2  VARCHAR2(220) DEFAULT '' ) ") = True Then
-                w_result = Enum顧客_売掛残_備考２.作成
+                If w_result <> Enum顧客_売掛残_備考２.失敗 Then w_result = Enum顧客_売掛残_備考２.作成
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客ＭＦ　備考２をTABLEに追加OK")
             Else
                 w_result = Enum顧客_売掛残_備考２.失敗
@@ -239,7 +239,7 @@ Partial Public Class mFrmOracleTableUP64
 
         If FncCheckColumn("SKMF", "URIZAN") = False Then
             If FncSQL_write_Exec("ALTER TABLE SKMF  ADD    ( URIZAN NUMBER(9,0) DEFAULT 0 ) ") = True Then
-                w_result = Enum顧客_売掛残_備考２.作成
+                If w_result <> Enum顧客_売掛残_備考２.失敗 Then w_result = Enum顧客_売掛残_備考２.作成
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客送信ファイル　売掛残をTABLEに追加OK")
             Else
                 w_result = Enum顧客_売掛残_備考２.失敗
@@ -249,7 +249,7 @@ Partial Public Class mFrmOracleTableUP64
 
         If FncCheckColumn("SKMF", "MEMO2") = False Then
             If FncSQL_write_Exec("ALTER TABLE SKMF  ADD    ( MEMO2  VARCHAR2(220) DEFAULT '' ) ") = True Then
-                w_result = Enum顧客_売掛残_備考２.作成
+                If w_result <> Enum顧客_売掛残_備考２.失敗 Then w_result = Enum顧客_売掛残_備考２.作成
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客送信ファイル　備考２をTABLEに追加OK")
             Else
                 w_result = Enum顧客_売掛残_備考２.失敗
@@ -807,7 +807,7 @@ Partial Public Class mFrmOracleTableUP64
         'DB更新
         mtrnOracle = mcnnMate.BeginTransaction
         ' Unlike the other steps, this one opens its transaction itself rather than in the caller.
-        w_Sql = "ALTER TABLE HACYU MODIFY (TENPO  NUMBER(05.0) ) " & vbNewLine
+        w_Sql = "ALTER TABLE HACYU MODIFY (TENPO  NUMBER(05,0) ) " & vbNewLine
         If FncSQL_write_Exec(w_Sql) = True Then
             mtrnOracle.Commit()
         Else

@@ -14,16 +14,15 @@ Partial Public Class mFrmOracleTableUP64
 
         gobjCommDB.mstrPATH = gstrAPL_PATH
 
-        ' If startup or the connection fails, the handler returns early and none of the settings
-        ' below are loaded.
+        ' If startup or the connection fails, the program ends after the message.
         If gobjCommDB.pfc共通開始(Nothing) = False Then
             MsgBox("プログラム開始できませんでした。強制終了いたします。")
-            Exit Sub
+            End
         End If
 
         If gobjCommDB.pfcDBOpen() = False Then
             MsgBox("データベースに接続できませんでした。強制終了いたします。")
-            Exit Sub
+            End
         End If
 
         ' The operator checker must share the open connection before the first operator check in

@@ -488,7 +488,7 @@ Partial Public Class mFrmOracleTableUP64
     ''' 1)	店舗
     ''' 現在は、3桁のところ、5桁に変更されます。
     ''' ただし、現在入っているデータは、後ろに0が2桁入ります。
-    ''' MODIFY (TENPO  NUMBER(05.0) )
+    ''' MODIFY (TENPO  NUMBER(05,0) )
     ''' </summary>
     Private Function FncタグＴＲ_店舗() As Boolean
 
@@ -538,7 +538,7 @@ Partial Public Class mFrmOracleTableUP64
 
         ' Only the column definition changes. No UPDATE runs here, so existing values keep the
         ' same numbers.
-        strSQL = "ALTER TABLE TAGTR MODIFY (TENPO  NUMBER(05.0) ) " + vbNewLine
+        strSQL = "ALTER TABLE TAGTR MODIFY (TENPO  NUMBER(05,0) ) " + vbNewLine
         If FncSQL_write_Exec(strSQL) = True Then
             mtrnOracle.Commit()
         Else
@@ -611,14 +611,14 @@ Partial Public Class mFrmOracleTableUP64
         FncタグＴＲ_CM追加_Go = True
         Dim strSQL As String
 
-        ' CM1 and CM2 are NUMBER(3,0), at most three whole digits. TEIKA is NUMBER(11,2), up to
+        ' CM1 and CM2 are NUMBER(4,0), at most four whole digits. TEIKA is NUMBER(11,2), up to
         ' 999999999.99.
         strSQL = "ALTER TABLE TAGTR " & _
-                                 " ADD   ( CM1 NUMBER(3,0) DEFAULT 0 ) " + vbNewLine
+                                 " ADD   ( CM1 NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
         If FncSQL_write_Exec(strSQL) = True Then
 
             strSQL = "ALTER TABLE TAGTR " & _
-                     " ADD   ( CM2 NUMBER(3,0) DEFAULT 0 ) " + vbNewLine
+                     " ADD   ( CM2 NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
             If FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL = "ALTER TABLE TAGTR " & _

@@ -256,9 +256,9 @@ Partial Public Class mFrmOracleTableUP64
 
         ' NDATES is added before NDATEE. Each ADD is its own DDL statement and Oracle commits it
         ' as it runs, so if the second fails, the first column remains.
-        P_strSQL = "ALTER TABLE SIIRE ADD (NDATES  NUMBER(8.0) DEFAULT 0 ) " & vbCrLf
+        P_strSQL = "ALTER TABLE SIIRE ADD (NDATES  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = True Then
-            P_strSQL = "ALTER TABLE SIIRE ADD (NDATEE  NUMBER(8.0) DEFAULT 0 ) " & vbCrLf
+            P_strSQL = "ALTER TABLE SIIRE ADD (NDATEE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
             If FncSQL_write_Exec(P_strSQL) = True Then
             Else
                 FncSIIRE_NDATE_Create = False

@@ -128,7 +128,7 @@ Partial Public Class mFrmOracleTableUP64
 
         ' Widening the precision of a NUMBER column keeps the values already stored, so this can
         ' run on a table that holds data.
-        strSQL = "ALTER TABLE KIKATR MODIFY (KUBN  NUMBER(08.0) ) " & vbCrLf
+        strSQL = "ALTER TABLE KIKATR MODIFY (KUBN  NUMBER(08,0) ) " & vbCrLf
 
         If FncSQL_write_Exec(strSQL) Then
             '_/_/_/ 処理終了

@@ -729,7 +729,7 @@ Partial Public Class mFrmOracleTableUP64
         strSQL = ""
         ' MAKER gets DEFAULT 0 so every existing row already holds a value before MAKER joins the
         ' primary key, since Oracle never allows a null in a key column.
-        strSQL = strSQL & " ALTER TABLE HINWARI  ADD (MAKER  NUMBER(9.0) DEFAULT 0 ) "
+        strSQL = strSQL & " ALTER TABLE HINWARI  ADD (MAKER  NUMBER(9,0) DEFAULT 0 ) "
 
         If FncSQL_write_Exec(strSQL) Then
 

@@ -104,8 +104,8 @@ Namespace Oracle.DataAccess.Client
             Const opt As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
             Dim s As String = strSQL.Trim()
             s = Regex.Replace(s, "\bVARCHAR2\b", "VARCHAR", opt)
-            ' NUMBER(p,s), NUMBER(p.s) and NUMBER(p)
-            s = Regex.Replace(s, "\bNUMBER\s*\(\s*(\d+)\s*[,.]\s*(\d+)\s*\)", "NUMERIC($1,$2)", opt)
+            ' NUMBER(p,s) and NUMBER(p); a precision that is not an integer, as NUMBER(2.0), is refused as on Oracle
+            s = Regex.Replace(s, "\bNUMBER\s*\(\s*(\d+)\s*,\s*(\d+)\s*\)", "NUMERIC($1,$2)", opt)
             s = Regex.Replace(s, "\bNUMBER\s*\(\s*(\d+)\s*\)", "NUMERIC($1)", opt)
             s = Regex.Replace(s, "\bNUMBER\b", "NUMERIC", opt)
             s = Regex.Replace(s, "\bUSING\s+INDEX\s+TABLESPACE\s+\w+", "", opt)

@@ -28,8 +28,8 @@ Public Class StartTests
         FreshDatabase()
         WriteSettings(Sub(ini) ini.Xmlオラクル = ini.Xmlオラクル.Replace(":5432/", ":1/"))
 
-        ' After the message the start goes on without a connection, and the program ends on its first query.
-        Dim strOut As String = Start("OracleTableUP64.Tests.exe", "", "answer OK", intExitCode:=1)
+        ' After the message the program ends, as it says.
+        Dim strOut As String = Start("OracleTableUP64.Tests.exe", "", "answer OK")
 
         Assert.Equal({"データベースに接続できませんでした。強制終了いたします。"}, Printed(strOut, "message"))
     End Sub

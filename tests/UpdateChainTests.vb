@@ -17,6 +17,10 @@ Public Class UpdateChainTests
 
         Assert.Equal(20, Columns("SYOHN").Where(Function(c) c.StartsWith("HUKIN")).Count())
         Assert.Equal(KisetuTables.OrderBy(Function(t) t), Query("SELECT TABLE_NAME AS V FROM ALL_TAB_COLUMNS WHERE COLUMN_NAME = 'KISETU' AND DATA_PRECISION = 4 ORDER BY TABLE_NAME").Intersect(KisetuTables))
+        ' Whole-number precisions, and TAGTR's comments hold four digits.
+        Assert.Equal({"HACYU.TENPO=5", "HINWARI.MAKER=9", "KIKATR.KUBN=8", "SIIRE.NDATEE=8", "SIIRE.NDATES=8", "TAGTR.CM1=4", "TAGTR.CM2=4", "TAGTR.TENPO=5", "TOKBI.TAISYO=1", "URTZT.SENDFLAG=2"},
+                     Query("SELECT TABLE_NAME || '.' || COLUMN_NAME || '=' || DATA_PRECISION AS V FROM ALL_TAB_COLUMNS WHERE TABLE_NAME || '.' || COLUMN_NAME IN " &
+                           "('HACYU.TENPO', 'HINWARI.MAKER', 'KIKATR.KUBN', 'SIIRE.NDATEE', 'SIIRE.NDATES', 'TAGTR.CM1', 'TAGTR.CM2', 'TAGTR.TENPO', 'TOKBI.TAISYO', 'URTZT.SENDFLAG') ORDER BY 1"))
         Assert.Equal({"SYOHN_IDX_1"}, Query("SELECT INDEX_NAME AS V FROM USER_INDEXES WHERE INDEX_NAME = 'SYOHN_IDX_1'"))
         Assert.Equal({"BHNZYSEQ_999", "HTTZM_999", "JYTUSEQ_999", "KAKUDOUP_999", "SYOHNSEQ_888"},
                      Query("SELECT UPPER(SEQUENCE_NAME) AS V FROM INFORMATION_SCHEMA.SEQUENCES ORDER BY 1"))
@@ -89,10 +93,29 @@ Public Class UpdateChainTests
         Assert.Contains("lblHINBANTRGTR_30=HINBAN　テーブルエラーです。", Printed(strOut, "label"))
         Assert.Contains("lblTAGTR_Tenpo=店舗５桁対応完了しました。", Printed(strOut, "label"))
 
-        FreshDatabase("ALTER TABLE URPRM ADD COLUMN CLASS NUMERIC(4)")
+        ' IDOPR, the fourth table that the 石丸 step adds CLASS to, is a view; the steps before that alter it find theirs done.
+        FreshDatabase("ALTER TABLE SYOHN ALTER COLUMN KISETU TYPE NUMERIC(4)", "ALTER TABLE IDOTZ ADD COLUMN SIDATE NUMERIC(8)",
+                      "ALTER TABLE IDOPR RENAME TO IDOPR0", "ALTER TABLE IDOPR0 ADD COLUMN COLOR VARCHAR(10)", "CREATE VIEW IDOPR AS SELECT * FROM IDOPR0")
         strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
         Assert.Contains("lblTalrarix=ＮＧ_T", Printed(strOut, "label"))
         Assert.Contains("lblSelreno=ＯＫ", Printed(strOut, "label"))
+
+        ' KMF is a view, so its two columns fail; SKMF's, added after them, do not hide that.
+        FreshDatabase("ALTER TABLE KMF RENAME TO KMF0", "ALTER TABLE KMF0 ADD COLUMN PID VARCHAR(20), ADD COLUMN RPOINT NUMERIC(9)", "CREATE VIEW KMF AS SELECT * FROM KMF0")
+        strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
+        Assert.Contains("lblKFM_Add_URIZAN_MEMO2=ＮＧ", Printed(strOut, "label"))
+    End Sub
+
+    <Fact>
+    Public Sub AStepThatAnEarlierRunLeftHalfDoneIsFinished()
+        ' An earlier run of the 石丸 step added URTZM.CLASS, the first of its six, and failed on the next.
+        FreshDatabase("ALTER TABLE URTZM ADD COLUMN CLASS NUMERIC(4) DEFAULT 0")
+        WriteSettings(Sub(ini) Return)
+
+        Start("OracleTableUP64.exe", "AUTO")
+
+        Assert.Equal({"IDOPR", "IDOTZ", "SIPRM", "SITZM", "URPRM", "URTZM"},
+                     Query("SELECT TABLE_NAME AS V FROM ALL_TAB_COLUMNS WHERE COLUMN_NAME = 'CLASS' AND TABLE_NAME IN ('URTZM', 'URPRM', 'IDOTZ', 'IDOPR', 'SITZM', 'SIPRM') ORDER BY 1"))
     End Sub
 
 End Class
