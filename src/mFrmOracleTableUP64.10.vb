@@ -188,6 +188,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             SYOHNPR_A.Text = "Pass"
 
         Catch ex As Exception
@@ -227,6 +228,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             SyohnPR_SEQ_A.Text = "Pass"
 
         Catch ex As Exception
@@ -432,6 +434,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSYRITU.Text = "Pass"
 
         Catch ex As Exception
@@ -514,6 +517,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblEIGYO_KYAKU.Text = "Pass"
 
         Catch ex As Exception
@@ -605,6 +609,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKINTAI.Text = "Pass_M"
             gblnPass1 = True
 
@@ -698,6 +703,7 @@ Partial Public Class mFrmOracleTableUP64
 
             ' クエリーの実行
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKINTAI.Text = "Pass_T"
             gblnPass2 = True
 

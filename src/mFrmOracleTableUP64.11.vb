@@ -33,6 +33,7 @@ Partial Public Class mFrmOracleTableUP64
             ' and the error itself is neither shown nor logged. "Pass" means the column was
             ' already there and nothing was changed.
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblSiftTr_ADD.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -116,6 +117,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblURTZT_SEND.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -192,6 +194,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             ' One label serves all four steps, so it ends up showing the last step reached. An ＯＫ
             ' from creating the table is overwritten by the next step's Pass, and an NG from a
             ' function step names that function.
@@ -219,6 +222,7 @@ Partial Public Class mFrmOracleTableUP64
                     .Connection = mcnnMate
                 End With
                 drdMate = mcmdMate.ExecuteReader()
+                drdMate.Close()
                 lblBHNZAIHYO.Text = "Pass"
             Catch ex As Exception
                 mtrnOracle = mcnnMate.BeginTransaction

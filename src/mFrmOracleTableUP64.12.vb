@@ -407,6 +407,7 @@ Partial Public Class mFrmOracleTableUP64
                     intKeta = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
             ' Only SYOHN is measured. At precision 4, all eighteen tables are taken as already
             ' widened.
@@ -518,6 +519,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             Me.lblTenpoFCode.Text = "Pass"
 
         Catch oraEx As Exception
@@ -585,6 +587,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             Me.lblTenpo_Frikomi.Text = "Pass"
 
         Catch oraEx As Exception
@@ -687,6 +690,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             Me.lblTanFuri.Text = "Pass"
 
         Catch oraEx As Exception
@@ -767,6 +771,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             Me.lblColorSizeName.Text = "Pass"
 
         Catch oraEx As Exception

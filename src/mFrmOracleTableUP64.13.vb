@@ -45,6 +45,7 @@ Partial Public Class mFrmOracleTableUP64
                     .CommandText = SQL
                     .Connection = mcnnMate
                     drdMate = mcmdMate.ExecuteReader
+                    drdMate.Close()
                 End With
 
             Catch ex As Exception
@@ -99,6 +100,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblKAKUDoUp_SEQ.Text = "Pass"
         Catch ex As Exception
@@ -131,6 +133,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblKAKUDoUp_Table.Text = "Pass"
         Catch ex As Exception
@@ -267,6 +270,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblExChange.Text = "Pass"
         Catch ex As Exception
@@ -325,6 +329,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblExChange_Siire.Text = "Pass"
         Catch ex As Exception
@@ -368,6 +373,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblExChange_SITZT.Text = "Pass"
         Catch ex As Exception
@@ -460,6 +466,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblExChange_SITZM.Text = "Pass"
         Catch ex As Exception
@@ -507,6 +514,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblExChange_IDOTZ.Text = "Pass"
         Catch ex As Exception
@@ -585,6 +593,7 @@ Partial Public Class mFrmOracleTableUP64
 
                     End If
                 End With
+                drdMate.Close()
             End With
             If Leng = F実行 Then
                 Me.lblEXCHANGE_Rate.Text = "Pass"
@@ -632,6 +641,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblTOKBI_Taisyo.Text = "Pass"
         Catch ex As Exception
@@ -681,6 +691,7 @@ Partial Public Class mFrmOracleTableUP64
                 .CommandText = SQL
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
+                drdMate.Close()
             End With
             Me.lblHACYU_Send.Text = "Pass"
         Catch ex As Exception

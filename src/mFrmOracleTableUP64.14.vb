@@ -26,6 +26,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblHAMITU.Text = "Pass"
 
@@ -162,6 +163,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblTalrarix.Text = "Pass_T"
             gblnPass1 = True
@@ -275,6 +277,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblTalrarix.Text = "Pass_K"
             gblnPass2 = True
@@ -364,6 +367,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblTalrarix.Text = "Pass_S"
             gblnPass3 = True
@@ -524,6 +528,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblSozai.Text = "Pass"
 
@@ -618,6 +623,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblKAURKAN.Text = "Pass"
 
@@ -702,6 +708,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblHARAI_A.Text = "Pass"
 
@@ -803,6 +810,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblBSyohn.Text = "Pass"
 
@@ -902,6 +910,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             Me.lblSYUZEI.Text = "Pass"
 

@@ -23,6 +23,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblBankFuri.Text = ""
         Catch ex As Exception
             ' ALTER TABLE and CREATE TABLE are DDL, and Oracle commits each one as it runs.
@@ -92,6 +93,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             ' lblBankFuri is shared with the TENPO step, so whichever of the two runs last decides
             ' what the label shows.
             lblBankFuri.Text = "Pass"
@@ -151,6 +153,7 @@ Partial Public Class mFrmOracleTableUP64
                     w_column_len = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
             ' Only exactly 3 counts as done. 5, 0 or any other width goes on to the update.
             If w_column_len = 3 Then
@@ -293,8 +296,10 @@ Partial Public Class mFrmOracleTableUP64
             ' ROWNUM = 1 limits the result to at most one row, so HasRows alone answers the
             ' question.
             If drdMate.HasRows = True Then
+                drdMate.Close()
                 Return True
             Else
+                drdMate.Close()
                 Return False
             End If
 
@@ -321,6 +326,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKMF_PID.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -384,6 +390,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKMF_RPOINT.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -454,6 +461,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKFMSUB_CREATE.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -544,6 +552,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKMF_TENPO.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -623,6 +632,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblLBDATA.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -702,6 +712,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblLBDATA_Hname.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -779,6 +790,7 @@ Partial Public Class mFrmOracleTableUP64
                     w_column_len = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
             ' Only exactly 5 passes. A missing row leaves w_column_len at 0, so the MODIFY is
             ' attempted.

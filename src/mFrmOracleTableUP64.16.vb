@@ -80,6 +80,7 @@ Partial Public Class mFrmOracleTableUP64
             ' block. Any other error on this call also leads there, so the Catch block cannot tell
             ' a missing column from a lost connection.
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             ' Reaching this line proves the column exists, so nothing is altered and no
             ' transaction is opened.
             lblURTZM_SENDFLAG.Text = "Pass"

@@ -494,6 +494,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblPosAction.Text = "Pass"
         Catch ex As Exception
             'ERR
@@ -576,6 +577,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblPosFSC1.Text = "Pass"
         Catch ex As Exception
             'ERR
@@ -659,6 +661,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblPosFsc2.Text = "Pass"
         Catch ex As Exception
             'ERR

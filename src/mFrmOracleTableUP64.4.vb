@@ -69,6 +69,7 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblPosTender.Text = "Pass"
         Catch ex As Exception
             ' CREATE TABLE is DDL, which Oracle commits itself. The table therefore exists as soon
@@ -166,6 +167,7 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblVVWEBHA.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -293,6 +295,7 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblVVWEBSE.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -407,6 +410,7 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblvvwebre.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -542,6 +546,7 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
             lblTenpoS.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -571,6 +576,7 @@ Partial Public Class mFrmOracleTableUP64
                 mcmdMate.CommandText = strSQL
                 mcmdMate.Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader()
+                drdMate.Close()
                 lblSiireS.Text = "Pass"
             Catch ex As Exception
                 mtrnOracle = mcnnMate.BeginTransaction
@@ -594,6 +600,7 @@ Partial Public Class mFrmOracleTableUP64
                 mcmdMate.CommandText = strSQL
                 mcmdMate.Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader()
+                drdMate.Close()
                 lblSyohnS.Text = "Pass"
             Catch ex As Exception
                 mtrnOracle = mcnnMate.BeginTransaction

@@ -211,6 +211,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             ' Pass means the column was already there and nothing was changed.
             lblBrilalioZ.Text = "Pass"
 
@@ -299,6 +300,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblBrilalioM.Text = "Pass"
 
         Catch ex As Exception
@@ -515,6 +517,7 @@ Partial Public Class mFrmOracleTableUP64
 
                 End If
             End With
+            drdMate.Close()
             ' If no row is found, intLeng stays at 0. Any precision other than 5, larger or
             ' smaller, goes to the widen step.
             If intLeng = 5 Then
@@ -589,6 +592,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             TRGTR_CM.Text = "Pass"
 
         Catch ex As Exception
@@ -688,6 +692,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSelreno.Text = "Pass_U"
             gblnPass1 = True
         Catch ex As Exception
@@ -820,6 +825,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSelreno.Text = "Pass"
             gblnPass2 = True
         Catch ex As Exception
@@ -927,6 +933,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblREQODR.Text = "Pass"
 
         Catch ex As Exception

@@ -96,6 +96,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             ' All three pack-flag steps write to lblREQODR, so the label shows whichever of them
             ' ran last.
             lblREQODR.Text = "Pass"
@@ -144,6 +145,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblREQODR.Text = "Pass"
 
             Exit Function
@@ -189,6 +191,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblREQODR.Text = "Pass"
 
             Exit Function
@@ -232,6 +235,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSiire_NDATE.Text = "Pass"
             Exit Function
         Catch ex As Exception
@@ -278,6 +282,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             siire_site_a.Text = "Pass"
             Exit Function
         Catch ex As Exception
@@ -352,6 +357,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSITZMNFLAG.Text = "Pass"
             Exit Function
         Catch ex As Exception
@@ -468,6 +474,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSITZN.Text = "Pass"
             Exit Function
         Catch ex As Exception
@@ -557,6 +564,7 @@ Partial Public Class mFrmOracleTableUP64
                     P_intLeng = CInt(.Item("LENG"))
                 End If
             End With
+            drdMate.Close()
             ' 11 is the precision the widening sets, so a column already at 11 counts as done.
             ' Only SITZM.UKIN is checked, and it stands for all six columns widened below.
             If P_intLeng = 11 Then
@@ -656,6 +664,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKIKAKUMF.Text = "Pass"
             Exit Function
         Catch ex As Exception
@@ -722,6 +731,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblKIKAKUTR.Text = "Pass"
             Exit Function
         Catch ex As Exception

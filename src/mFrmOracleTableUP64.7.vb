@@ -93,6 +93,7 @@ Partial Public Class mFrmOracleTableUP64
                     intLENG = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
             ' Exactly eight counts as already widened; any other precision, including the 1 the
             ' create step gives KUBN, leads to the ALTER. If no row was read, intLENG stays 0 and
@@ -178,6 +179,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
 
             lblTaxFree.Text = "Pass"
 
@@ -375,6 +377,7 @@ Partial Public Class mFrmOracleTableUP64
             ' Labels mean "Pass" when the object was already there, ＯＫ when it was created in this
             ' run, and ＮＧ when creation failed.
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblHTTZMSEQ.Text = "Pass"
         Catch ex As Exception
             ' The transaction is opened only on the create path. The commit runs only when
@@ -425,6 +428,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblHTTZM.Text = "Pass"
 
         Catch ex As Exception
@@ -519,6 +523,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblSAINYU.Text = "Pass"
 
         Catch ex As Exception
@@ -608,6 +613,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
 
             lblTORIOKI.Text = "Pass"
 
@@ -833,6 +839,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblJYUTYUSEQ.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
@@ -883,6 +890,7 @@ Partial Public Class mFrmOracleTableUP64
             ' Reaching this line means the table exists. Its columns are not compared with the
             ' expected layout.
             drdMate = mcmdMate.ExecuteReader
+            drdMate.Close()
             lblJYUTYU.Text = "Pass"
 
         Catch ex As Exception

@@ -158,6 +158,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lblHinban_ColorPat.Text = "Pass"
 
@@ -272,6 +273,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lbl081002_1.Text = "Pass"
 
@@ -357,6 +359,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lbl081002_2.Text = "Pass"
 
@@ -426,6 +429,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lbl081002_3.Text = "Pass"
 
@@ -494,6 +498,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lbl081002_4.Text = "Pass"
 
@@ -575,10 +580,10 @@ Partial Public Class mFrmOracleTableUP64
                 End If
 
             End With
+            drdMate.Close()
 
-            ' Any length other than exactly 30, larger ones included, leads to the MODIFY to
-            ' VARCHAR2(30).
-            If WK_LENG = 30 Then
+            ' A length under 30 leads to the MODIFY to VARCHAR2(30).
+            If WK_LENG >= 30 Then
 
                 lblHINBANTRGTR_30.Text = "Pass"
 
@@ -689,6 +694,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lblHINWARI_Maker.Text = "Pass"
 
@@ -800,6 +806,7 @@ Partial Public Class mFrmOracleTableUP64
                 End If
 
             End With
+            drdMate.Close()
 
             If WK_LENG = 10 Then
 
@@ -913,6 +920,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lblHINWARI.Text = "Pass"
 
@@ -999,6 +1007,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
 
             drdMate = mcmdMate.ExecuteReader()
+            drdMate.Close()
 
             lblHINWARI.Text = "Pass"
 
@@ -1100,6 +1109,7 @@ Partial Public Class mFrmOracleTableUP64
                 End If
 
             End With
+            drdMate.Close()
 
             If index_name.CompareTo("SYOHN_IDX_1") = 0 Then
 

@@ -27,6 +27,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             ' Label states used throughout: Pass means the column was already there, ＯＫ means it
             ' was added on this run, ＮＧ means adding it failed.
@@ -124,10 +125,10 @@ Partial Public Class mFrmOracleTableUP64
                     iLeng = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
-            ' Only an exact length of 60 passes. Any other length, shorter or longer, is sent to
-            ' MODIFY to VARCHAR2(60).
-            If iLeng = 60 Then
+            ' A length of 60 or more passes. A shorter one is sent to MODIFY to VARCHAR2(60).
+            If iLeng >= 60 Then
                 lbl商品名称カナ60桁.Text = "Pass"
                 Exit Function
             End If
@@ -242,10 +243,11 @@ Partial Public Class mFrmOracleTableUP64
                     iLeng = .Item("LENG")
                 End If
             End With
+            drdMate.Close()
 
-            ' Only an exact 60 passes. A row that is missing leaves iLeng at 0, which leads to the
-            ' update.
-            If iLeng = 60 Then
+            ' A length of 60 or more passes. A row that is missing leaves iLeng at 0, which leads
+            ' to the update.
+            If iLeng >= 60 Then
                 lbl商品名称60桁.Text = "Pass"
                 Exit Function
             End If
@@ -345,6 +347,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblSyohn_HtDate.Text = "Pass"
         Catch oExcept As Exception
@@ -452,6 +455,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblSyohn_KDATE.Text = "Pass"
         Catch oExcept As Exception
@@ -532,6 +536,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblSyohn_Gazou.Text = "Pass"
         Catch oExcept As Exception
@@ -644,6 +649,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblHUkin_Syohn.Text = "Pass"
         Catch oExcept As Exception
@@ -800,6 +806,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblHUkin_SSYOHN.Text = "Pass"
         Catch oExcept As Exception
@@ -952,6 +959,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()                  'テーブル 取得SQL実行
+            drdMate.Close()
 
             lblHUkin_SYOHNPR.Text = "Pass"
         Catch oExcept As Exception

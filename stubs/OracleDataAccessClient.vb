@@ -41,6 +41,9 @@ Namespace Oracle.DataAccess.Client
     Public Class OracleTransaction
         Public Sub Commit()
         End Sub
+
+        Public Sub Rollback()
+        End Sub
     End Class
 
     Public Class OracleParameterCollection
@@ -182,6 +185,11 @@ Namespace Oracle.DataAccess.Client
                 Return mtbl.Rows(mintRow)(strName)
             End Get
         End Property
+
+        ''' <summary>The result was read whole, so closing only lets it go.</summary>
+        Public Sub Close()
+            mtbl.Clear()
+        End Sub
     End Class
 
 End Namespace
