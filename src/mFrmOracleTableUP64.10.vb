@@ -201,6 +201,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "商品変更履歴(SYOHNPR)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 SYOHNPR_A.Text = "ＮＧ"
                 FncSYOHNPR_Check = False
             End If
@@ -239,6 +240,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "商品変更連番(SYOHNSEQ_888)をSEQUENCEにOK")
             Else
+                mtrnOracle.Rollback()
                 SyohnPR_SEQ_A.Text = "ＮＧ"
                 FncSYOHNPR_Check = False
             End If
@@ -445,6 +447,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "商品掛率(SYRITU)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblSYRITU.Text = "ＮＧ"
                 FncSYRITU_TABLE = False
             End If
@@ -529,6 +532,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "営業に客数を作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblEIGYO_KYAKU.Text = "ＮＧ"
                 Fnc営業_KYAKU追加_SUB = False
             End If
@@ -626,6 +630,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "勤怠シフトMFを作成しました。")
             Else
+                mtrnOracle.Rollback()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "勤怠シフトMFの作成を失敗しました。")
                 FncRalberel_KINTAI_ADD_SUBM = False
             End If
@@ -718,6 +723,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "勤怠シフトTRを作成しました。")
             Else
+                mtrnOracle.Rollback()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "勤怠シフトTRの作成を失敗しました。")
                 FncRalberel_KINTAI_ADD_SUBT = False
             End If

@@ -42,6 +42,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID + " ,勤怠ＴＲに項目追加しました。 ")
             Else
+                mtrnOracle.Rollback()
                 lblSiftTr_ADD.Text = "ＮＧ"
                 bolSet = False
             End If
@@ -127,6 +128,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID + " , 売上合計(SENDFLAG)TABLEをに追加OK")
 
             Else
+                mtrnOracle.Rollback()
                 '//失敗
                 lblURTZT_SEND.Text = "ＮＧ"
                 bolSet = False
@@ -206,6 +208,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID + " , 売変売価在庫評価(BAIHEN_ZAIHYO)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblBHNZAIHYO.Text = "ＮＧ"
                 bolSet = False
             End If
@@ -231,6 +234,7 @@ Partial Public Class mFrmOracleTableUP64
                     mtrnOracle.Commit()
                     gobjCommDB.psbログ出力(gstrPGMID + " , 売変売価在庫評価(BHNZYSEQ_999)をSEQUENCEにOK")
                 Else
+                    mtrnOracle.Rollback()
                     lblBHNZAIHYO.Text = "ＮＧ"
                     bolSet = False
                 End If
@@ -247,6 +251,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID + " , 売変売価在庫評価(F_BHNZAIHYO_ZAIKO)を作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblBHNZAIHYO.Text = "NG(F_BHNZAIHYO_ZAIKO)"
                 bolSet = False
             End If
@@ -260,6 +265,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID + " , 売変売価在庫評価(F_BHNZAIHYO_ARAIGAE)を作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblBHNZAIHYO.Text = "NG(F_BHNZAIHYO_ARAIGAE)"
                 bolSet = False
             End If

@@ -485,6 +485,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
 
             Else
+                mtrnOracle.Rollback()
                 Fnc季節４桁_UpDate = False
 
                 ' The first failure stops the loop. Tables after it are left as they were, and the
@@ -532,6 +533,7 @@ Partial Public Class mFrmOracleTableUP64
                 '処理ログ
                 gobjCommDB.psbログ出力(gstrPGMID & " , 店舗_振込先コードをTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 '更新失敗
 
                 Me.lblTenpoFCode.Text = "ＮＧ"
@@ -600,6 +602,7 @@ Partial Public Class mFrmOracleTableUP64
                 '処理ログ
                 gobjCommDB.psbログ出力(gstrPGMID & " , 店舗_振込先をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 '更新失敗
 
                 Me.lblTenpo_Frikomi.Text = "ＮＧ"
@@ -703,6 +706,7 @@ Partial Public Class mFrmOracleTableUP64
                 '処理ログ
                 gobjCommDB.psbログ出力(gstrPGMID & " , 担当者売上振替(TANFURI)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 '更新失敗
 
                 Me.lblTanFuri.Text = "ＮＧ"

@@ -60,11 +60,13 @@ Partial Public Class mFrmOracleTableUP64
                     If FncSQL_write_Exec(SQL) = True Then
                         mtrnOracle.Commit()
                     Else
+                        mtrnOracle.Rollback()
                         blnRes = False
                         ' Exit For skips every table after this one in the list.
                         Exit For
                     End If
                 Else
+                    mtrnOracle.Rollback()
                     blnRes = False
                     Exit For
                 End If
@@ -110,6 +112,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "格下格上(KAKUDOUP_999)をSEQUENCEにOK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblKAKUDoUp_SEQ.Text = "ＮＧ"
                 blnRes = False
             End If
@@ -143,6 +146,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "格下格上(KAKUDOUP)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblKAKUDoUp_Table.Text = "ＮＧ"
                 blnRes = False
             End If
@@ -280,6 +284,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替マスターを新規OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblExChange.Text = "ＮＧ"
                 blnRes = False
             End If
@@ -340,6 +345,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替仕入先OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblExChange_Siire.Text = "追加失敗しました。"
                 blnRes = False
             End If
@@ -383,6 +389,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替仕入合計OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblExChange_SITZT.Text = "追加失敗しました。"
                 blnRes = False
             End If
@@ -476,6 +483,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替仕入明細OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblExChange_SITZM.Text = "追加失敗しました。"
                 blnRes = False
             End If
@@ -524,6 +532,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替移動明細OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblExChange_IDOTZ.Text = "追加失敗しました。"
                 blnRes = False
             End If
@@ -621,6 +630,7 @@ Partial Public Class mFrmOracleTableUP64
         If FncSQL_write_Exec(SQL) = True Then
             mtrnOracle.Commit()
         Else
+            mtrnOracle.Rollback()
             blnRes = False
         End If
 
@@ -651,6 +661,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "特売ＴＲに対象(TAISYO)OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblTOKBI_Taisyo.Text = "ＮＧ"
                 blnRes = False
             End If
@@ -701,6 +712,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "発注TRに送信ﾌﾗｸﾞを作成しました。")
             Else
+                mtrnOracle.Rollback()
                 Me.lblHACYU_Send.Text = "ＮＧ"
                 blnRes = False
             End If

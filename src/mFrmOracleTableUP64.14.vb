@@ -41,6 +41,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 発注見積を新規OK")
             Else
+                mtrnOracle.Rollback()
                 Me.lblHAMITU.Text = "ＮＧ"
                 Fnc発注店舗_Check = False
             End If
@@ -181,6 +182,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＴＲにクラスを作成しました。")
             Else
+                mtrnOracle.Rollback()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＴＲにクラスの作成を失敗しました。")
                 FncTalrarix_TR_ADD_SUB = False
             End If
@@ -293,6 +295,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＫＭＦにクラスを作成しました。")
             Else
+                mtrnOracle.Rollback()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＫＭＦにクラスの作成を失敗しました。")
                 FncTalrarix_KMF_ADD_SUB = False
             End If
@@ -384,6 +387,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＳＹＯＨＮに値引発注を作成しました。")
                 Me.lblTalrarix.Text = "ＯＫ"
             Else
+                mtrnOracle.Rollback()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ＳＹＯＨＮに値引発注の作成を失敗しました。")
                 FncTalrarix_SYOHN_ADD_SUB = False
             End If
@@ -544,6 +548,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 素材(SOZAI)TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
                 Me.lblSozai.Text = "ＮＧ"
                 FncSOZAI_Check = False
             End If
@@ -638,6 +643,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 買掛売掛管理(KAURKAN)TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
                 Me.lblKAURKAN.Text = "ＮＧ"
                 FncKAURKAN_Check = False
             End If
@@ -723,6 +729,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 買掛支払予定(HARAI)TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
                 Me.lblHARAI_A.Text = "ＮＧ"
                 FncHARAI_Check = False
             End If
@@ -825,6 +832,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 速報商品(BSYOHN)TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
                 Me.lblBSyohn.Text = "ＮＧ"
                 FncBSYOHN_TABLE = False
             End If
@@ -925,6 +933,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 酒税報告(SYUZEI)TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
                 Me.lblSYUZEI.Text = "ＮＧ"
                 FncSYUZEI_Check = False
             End If

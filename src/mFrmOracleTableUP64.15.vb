@@ -36,6 +36,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 店舗MFに振込依頼人コード作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblBankFuri.Text = "ＮＧ"
                 Fnc銀行振込用追加_TENPO = False
                 Exit Function
@@ -104,6 +105,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 仕入合計に送信フラグ作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblBankFuri.Text = "ＮＧ"
                 Fnc銀行振込用追加_SITZT = False
                 Exit Function
@@ -335,6 +337,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客ＭＦ　携帯関係をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblKMF_PID.Text = "ＮＧ"
                 Fnc顧客_携帯関係追加 = False
                 Exit Function
@@ -399,6 +402,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客ＭＦ　累積ポイントをTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblKMF_RPOINT.Text = "ＮＧ"
                 Fnc顧客_累積ポイント追加 = False
                 Exit Function
@@ -470,6 +474,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客サブTABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblKFMSUB_CREATE.Text = "ＮＧ"
                 FncKMFSUB_Check = False
                 Exit Function
@@ -561,6 +566,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客店舗TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblKMF_TENPO.Text = "ＮＧ"
                 FncKMF_TENPO_Check = False
                 Exit Function
@@ -641,6 +647,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ラベルデータTABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblLBDATA.Text = "ＮＧ"
                 FncLBDATA_MF_Check = False
                 Exit Function
@@ -721,6 +728,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , ラベルデータに表示名称TABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblLBDATA_Hname.Text = "ＮＧ"
                 Fncラベル_表示名称追加 = False
                 Exit Function
@@ -823,6 +831,7 @@ Partial Public Class mFrmOracleTableUP64
         If FncSQL_write_Exec(w_Sql) = True Then
             mtrnOracle.Commit()
         Else
+            mtrnOracle.Rollback()
             FncHACYU_TENPO_UpDate = False
         End If
 

@@ -97,6 +97,7 @@ Partial Public Class mFrmOracleTableUP64
                 ' function returns False.
                 gobjCommDB.psbログ出力(gstrPGMID & " , 送信フラグをTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblURTZM_SENDFLAG.Text = "ＮＧ"
                 blnRtn = False
             End If

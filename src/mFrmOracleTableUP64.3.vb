@@ -506,6 +506,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 Call gobjCommDB.psbログ出力(gstrPGMID & " , POSアクションを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblPosAction.Text = "ＮＧ"
                 blnReturn = False
             End If
@@ -587,6 +588,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 Call gobjCommDB.psbログ出力(gstrPGMID & " , POSタッチパネルを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblPosFSC1.Text = "ＮＧ"
                 blnReturn = False
             End If
@@ -671,6 +673,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 Call gobjCommDB.psbログ出力(gstrPGMID & " , POSタッチパネル送信を新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblPosFsc2.Text = "ＮＧ"
                 blnReturn = False
             End If

@@ -83,6 +83,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , POSテンダーを新規OK")
             Else
+                mtrnOracle.Rollback()
                 ' Only the success path writes a log line here; a failure shows ＮＧ on the label
                 ' and returns False.
                 lblPosTender.Text = "ＮＧ"
@@ -176,6 +177,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , VV WEB-EDI 発注(VVWEBHA)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblVVWEBHA.Text = "ＮＧ"
                 Return False
             End If
@@ -304,6 +306,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , VV WEB-EDI 請求(VVWEBSE)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblVVWEBSE.Text = "ＮＧ"
                 Return False
             End If
@@ -419,6 +422,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , VV WEB-EDI 返品(VVWEBRE)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblvvwebre.Text = "ＮＧ"
                 Return False
             End If
@@ -555,6 +559,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 店舗ＭＦにそのや追加 OK")
             Else
+                mtrnOracle.Rollback()
                 ' Unlike the single-table checks, this step logs the failure as well as the
                 ' success.
                 lblTenpoS.Text = "ＮＧ"
@@ -585,6 +590,7 @@ Partial Public Class mFrmOracleTableUP64
                     mtrnOracle.Commit()
                     gobjCommDB.psbログ出力(gstrPGMID & " , 仕入ＭＦにそのや追加 OK")
                 Else
+                    mtrnOracle.Rollback()
                     lblSiireS.Text = "ＮＧ"
                     gobjCommDB.psbログ出力(gstrPGMID & " , 仕入ＭＦにそのや追加 NG")
                     FncBRILALIO_MasterTABLE_ADD = False
@@ -609,6 +615,7 @@ Partial Public Class mFrmOracleTableUP64
                     mtrnOracle.Commit()
                     gobjCommDB.psbログ出力(gstrPGMID & " , 商品ＭＦにそのや追加 OK")
                 Else
+                    mtrnOracle.Rollback()
                     lblSyohnS.Text = "ＮＧ"
                     gobjCommDB.psbログ出力(gstrPGMID & " , 商品ＭＦにそのや追加 NG")
                     FncBRILALIO_MasterTABLE_ADD = False

@@ -226,6 +226,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "在庫ｔｒにそのや追加 OK")
 
             Else
+                mtrnOracle.Rollback()
                 lblBrilalioZ.Text = "ＮＧ"
                 Return False
             End If
@@ -312,6 +313,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "明細系にそのや追加 OK")
 
             Else
+                mtrnOracle.Rollback()
                 lblBrilalioM.Text = "ＮＧ"
                 Return False
             End If
@@ -545,6 +547,7 @@ Partial Public Class mFrmOracleTableUP64
         If FncSQL_write_Exec(strSQL) = True Then
             mtrnOracle.Commit()
         Else
+            mtrnOracle.Rollback()
             Return False
         End If
 
@@ -604,6 +607,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "タグＴＲにコメントを作成しました。")
 
             Else
+                mtrnOracle.Rollback()
                 TRGTR_CM.Text = "ＮＧ"
                 Return False
             End If
@@ -706,6 +710,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "ＵＲＴＺに明細売掛を作成しました。")
             Else
+                mtrnOracle.Rollback()
                 Return False
             End If
         End Try
@@ -839,6 +844,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "ＫＭＦに明細売掛を作成しました。")
             Else
+                mtrnOracle.Rollback()
                 Return False
             End If
         End Try
@@ -943,6 +949,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "予約注文を新規OK")
             Else
+                mtrnOracle.Rollback()
 
                 lblREQODR.Text = "予約注文追加失敗しました。"
                 Return False

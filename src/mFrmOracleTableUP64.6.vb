@@ -112,6 +112,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 売上明細_詰合せ登録フラグOK")
             Else
+                mtrnOracle.Rollback()
                 lblREQODR.Text = "ＮＧ"
                 Return False
             End If
@@ -157,6 +158,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 売上履歴_詰合せ登録フラグOK")
             Else
+                mtrnOracle.Rollback()
                 lblREQODR.Text = "売上履歴追加失敗しました。"
                 Return False
             End If
@@ -203,6 +205,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 取置明細_詰合せ登録フラグOK")
             Else
+                mtrnOracle.Rollback()
                 lblREQODR.Text = "取置追加失敗しました。"
                 Return False
             End If
@@ -245,6 +248,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 仕入先_値引期間をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblSiire_NDATE.Text = "ＮＧ"
                 Return False
             End If
@@ -292,6 +296,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 仕入先_支払予定日をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 siire_site_a.Text = "ＮＧ"
                 Return False
             End If
@@ -588,32 +593,38 @@ Partial Public Class mFrmOracleTableUP64
         'SITZM
         P_strSQL = "ALTER TABLE  SITZM  MODIFY ( UKIN    NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
         P_strSQL = "ALTER TABLE  SITZM  MODIFY ( UKINS   NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
         P_strSQL = "ALTER TABLE  SITZM  MODIFY ( UKINN   NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
         'SIPRM
         P_strSQL = "ALTER TABLE  SIPRM  MODIFY ( UKIN    NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
         P_strSQL = "ALTER TABLE  SIPRM  MODIFY ( UKINS   NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
         P_strSQL = "ALTER TABLE  SIPRM  MODIFY ( UKINN   NUMBER(11,2) )" & vbCrLf
         If FncSQL_write_Exec(P_strSQL) = False Then
+            mtrnOracle.Rollback()
             Return False
         End If
 
@@ -674,6 +685,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 企画ＭＦTABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblKIKAKUMF.Text = "ＮＧ"
                 Return False
             End If
@@ -742,6 +754,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 企画ＴＲTABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblKIKAKUTR.Text = "ＮＧ"
                 Return False
             End If

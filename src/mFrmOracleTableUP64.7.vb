@@ -203,12 +203,13 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             ' Commit runs only when both stages returned True. On failure the label shows NG and
-            ' nothing is committed here.
+            ' the transaction is rolled back.
             If rtntbl Then
                 lblTaxFree.Text = "OK"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " ,免税関係を新規作成しました。")
             Else
+                mtrnOracle.Rollback()
                 lblTaxFree.Text = "NG"
                 blnRtn = False
             End If
@@ -388,6 +389,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 入出荷(HTTZM_999)をSEQUENCEにOK")
             Else
+                mtrnOracle.Rollback()
                 lblHTTZMSEQ.Text = "ＮＧ"
                 blnRtn = False
             End If
@@ -438,6 +440,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 入出荷(HTTZM)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblHTTZM.Text = "ＮＧ"
                 blnRtn = False
             End If
@@ -533,6 +536,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 再入荷予定(SAINYU)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblSAINYU.Text = "ＮＧ"
                 blnRtn = False
             End If
@@ -624,6 +628,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 取置明細(合計)(TRTZM/TRTZT)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblTORIOKI.Text = "ＮＧ"
                 blnRtn = False
             End If
@@ -848,6 +853,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 受注明細(JYTUSEQ_999)をSEQUENCEにOK")
             Else
+                mtrnOracle.Rollback()
                 lblJYUTYUSEQ.Text = "ＮＧ"
                 blnRtn = False
             End If
@@ -901,6 +907,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 受注明細(JYTZM)TABLEを新規OK")
             Else
+                mtrnOracle.Rollback()
                 lblJYUTYU.Text = "ＮＧ"
                 blnRtn = False
             End If

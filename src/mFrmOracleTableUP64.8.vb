@@ -193,6 +193,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             If Not blnRtn Then
+                mtrnOracle.Rollback()
 
                 lblHinban_ColorPat.Text = "ＮＧ"
 
@@ -332,6 +333,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             If Not blnRtn Then
+                mtrnOracle.Rollback()
 
                 lbl081002_1.Text = "ＮＧ"
 
@@ -402,6 +404,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             If Not blnRtn Then
+                mtrnOracle.Rollback()
 
                 lbl081002_2.Text = "ＮＧ"
 
@@ -471,6 +474,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             If Not blnRtn Then
+                mtrnOracle.Rollback()
 
                 lbl081002_3.Text = "ＮＧ"
 
@@ -540,6 +544,7 @@ Partial Public Class mFrmOracleTableUP64
             End If
 
             If Not blnRtn Then
+                mtrnOracle.Rollback()
 
                 lbl081002_4.Text = "ＮＧ"
 
@@ -632,12 +637,14 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
 
             Else
+                mtrnOracle.Rollback()
 
                 blnRtn = False
 
             End If
 
         Else
+            mtrnOracle.Rollback()
 
             blnRtn = False
 
@@ -712,6 +719,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 品番割引名称TABLEにMAKERを追加OK")
 
             Else
+                mtrnOracle.Rollback()
 
                 lblHINWARI_Maker.Text = "ＮＧ"
                 blnRtn = False
@@ -849,6 +857,7 @@ Partial Public Class mFrmOracleTableUP64
             mtrnOracle.Commit()
 
         Else
+            mtrnOracle.Rollback()
 
             blnRtn = False
 
@@ -938,6 +947,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 品番割引名称TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
 
                 lblHINWARI.Text = "ＮＧ"
                 blnRtn = False
@@ -1025,6 +1035,7 @@ Partial Public Class mFrmOracleTableUP64
                 gobjCommDB.psbログ出力(gstrPGMID & " , 品番割引TABLEを新規OK")
 
             Else
+                mtrnOracle.Rollback()
 
                 lblHINWARI.Text = "ＮＧ"
                 blnRtn = False

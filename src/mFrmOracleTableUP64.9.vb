@@ -48,6 +48,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品関係　メモをTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblSyohn_Memo.Text = "ＮＧ"
                 Fnc商品_メモ追加 = False
             End If
@@ -171,6 +172,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称カナ桁数60_UpDate = False
             Exit Function
         End If
@@ -183,6 +185,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称カナ桁数60_UpDate = False
             Exit Function
         End If
@@ -195,6 +198,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称カナ桁数60_UpDate = False
             Exit Function
         End If
@@ -284,6 +288,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称桁数60_UpDate = False
             Exit Function
         End If
@@ -296,6 +301,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称桁数60_UpDate = False
             Exit Function
         End If
@@ -308,6 +314,7 @@ Partial Public Class mFrmOracleTableUP64
             '------------------------------
             'DB処理失敗時
             '------------------------------
+            mtrnOracle.Rollback()
             Fnc商品_名称桁数60_UpDate = False
             Exit Function
         End If
@@ -361,6 +368,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品関係　日付２をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblSyohn_HtDate.Text = "ＮＧ"
                 Fnc商品_日付２追加 = False
             End If
@@ -467,6 +475,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品関係　決済日付をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblSyohn_KDATE.Text = "ＮＧ"
                 Fnc商品_決済日付追加 = False
             End If
@@ -548,6 +557,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品関係　画像ファイルをTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblSyohn_Gazou.Text = "ＮＧ"
                 Fnc商品_画像ファイル名追加 = False
             End If
@@ -661,6 +671,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品関係　販売価格１０をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblHUkin_Syohn.Text = "ＮＧ"
                 Fnc商品_販売価格１０_商品 = False
             End If
@@ -818,6 +829,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品送信関係　販売価格１０をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblHUkin_SSYOHN.Text = "ＮＧ"
                 Fnc商品_販売価格１０_送信商品 = False
             End If
@@ -973,6 +985,7 @@ Partial Public Class mFrmOracleTableUP64
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品履歴関係　販売価格１０をTABLEに追加OK")
             Else
+                mtrnOracle.Rollback()
                 lblHUkin_SYOHNPR.Text = "ＮＧ"
                 Fnc商品_販売価格１０_商品履歴 = False
             End If
