@@ -21,8 +21,9 @@ Partial Public Class mFrmOracleTableUP64
         Dim bolSet As Boolean = True
         Dim strSQL As String
 
-        ' Only CD_J is probed; its presence is taken to mean all three columns exist.
-        strSQL = " SELECT CD_J FROM SIFTTR WHERE ROWNUM = 1 "
+        ' STD_TIME_J, the last of the three columns added, is probed; its presence means all
+        ' three exist.
+        strSQL = " SELECT STD_TIME_J FROM SIFTTR WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -53,7 +54,7 @@ Partial Public Class mFrmOracleTableUP64
 
     ''' <summary>
     ''' Oracle commits each ALTER TABLE on its own. If a later column fails, the earlier ones stay
-    ''' in place, and the next run, which probes only CD_J, reports Pass.
+    ''' in place, and the next run skips them and adds the rest.
     ''' </summary>
     Private Function FncSiftTR_ADD_Create() As Boolean
         Dim bolSet As Boolean = True
@@ -61,10 +62,10 @@ Partial Public Class mFrmOracleTableUP64
 
         ' CD_J RSET　出力項目追加
         strSQL = "ALTER TABLE SIFTTR ADD ( CD_J NUMBER(3,0) DEFAULT 0 ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("SIFTTR", "CD_J") OrElse FncSQL_write_Exec(strSQL) = True Then
             ' SFLAG_J	RSET　出力項目追加
             strSQL = "ALTER TABLE SIFTTR ADD ( SFLAG_J NUMBER(2,0) DEFAULT 0 ) " & vbNewLine
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("SIFTTR", "SFLAG_J") OrElse FncSQL_write_Exec(strSQL) = True Then
                 ' STD_TIME_J	RSET　出力項目追加
                 strSQL = "ALTER TABLE SIFTTR ADD ( STD_TIME_J NUMBER(4,0) DEFAULT 0 ) " & vbNewLine
                 If FncSQL_write_Exec(strSQL) = True Then

@@ -988,9 +988,11 @@ Partial Public Class mFrmOracleTableUP64
 
         Fnc銀行振込用追加_Main = True
 
-        ' SITZT is attempted only when TENPO returns True. This function returns True either way.
+        ' SITZT is attempted only when TENPO returns True. A failure of either returns False.
         If Fnc銀行振込用追加_TENPO() = True Then
-            Fnc銀行振込用追加_SITZT()
+            Fnc銀行振込用追加_Main = Fnc銀行振込用追加_SITZT()
+        Else
+            Fnc銀行振込用追加_Main = False
         End If
 
     End Function

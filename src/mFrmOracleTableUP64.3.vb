@@ -279,6 +279,7 @@ Partial Public Class mFrmOracleTableUP64
             ' The settings dialog is modal. The function panel is redrawn afterwards.
             Dim frm As New FrmOracleTableUP6464_設定
             frm.ShowDialog()
+            frm.Dispose()
             frm = Nothing
 
             CntFP.cntsubFP_Disp(1)
@@ -366,6 +367,7 @@ Partial Public Class mFrmOracleTableUP64
 
         End With
 
+        frmgetMASTER.Dispose()
         frmgetMASTER = Nothing
 
     End Sub

@@ -575,8 +575,7 @@ Partial Public Class mFrmOracleTableUP64
     ''' 価格の場合は、要素によるのでCM1:3、CM2:0のみ登録
     ''' </summary>
     Private Function FncタグＴＲ_CM追加() As Boolean
-        FncタグＴＲ_CM追加 = True
-        FncタグＴＲ_CM追加_SUB()
+        FncタグＴＲ_CM追加 = FncタグＴＲ_CM追加_SUB()
 
     End Function
 

@@ -294,14 +294,14 @@ Partial Public Class mFrmOracleTableUP64
             ' Oracle commits implicitly around each ALTER TABLE, so a column added here stays even
             ' if a later ALTER in this chain fails, and Commit cannot undo it. SIZEPAT, the column
             ' probed above, is added last, so the probe passes only after all three adds have gone
-            ' through.
+            ' through. A column that an earlier run added is skipped.
             strSQL = "ALTER TABLE HINBAN  ADD (COLOR  VARCHAR2(10) DEFAULT ' ') " & vbNewLine
 
-            If FncSQL_write_Exec(strSQL) Then
+            If FncCheckColumn("HINBAN", "COLOR") OrElse FncSQL_write_Exec(strSQL) Then
 
                 strSQL = "ALTER TABLE HINBAN  ADD (TEIKA  NUMBER(11,2) DEFAULT 0 ) " & vbNewLine
 
-                If FncSQL_write_Exec(strSQL) Then
+                If FncCheckColumn("HINBAN", "TEIKA") OrElse FncSQL_write_Exec(strSQL) Then
 
                     strSQL = "ALTER TABLE HINBAN  ADD (SIZEPAT  NUMBER(3,0) DEFAULT 0 ) " & vbNewLine
 
@@ -348,7 +348,7 @@ Partial Public Class mFrmOracleTableUP64
     Private Function FncHACYU_TABLE_Check() As Boolean
 
         Dim blnRtn As Boolean = True
-        Dim strSQL As String = " SELECT SIZEPAT FROM HACYU WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT MPOS FROM HACYU WHERE ROWNUM = 1 "
 
         Try
 
@@ -375,10 +375,11 @@ Partial Public Class mFrmOracleTableUP64
             'トランザクションスタート
             mtrnOracle = mcnnMate.BeginTransaction
 
-            ' Only SIZEPAT is probed. MPOS is added after it in the same run.
+            ' MPOS, added after SIZEPAT, is probed, so a run that stopped after SIZEPAT is taken up
+            ' again and skips it. The same holds for SITZM and SIPRM below.
             strSQL = "ALTER TABLE HACYU   ADD (SIZEPAT  NUMBER(3,0) DEFAULT 0 ) " & vbNewLine
 
-            If FncSQL_write_Exec(strSQL) Then
+            If FncCheckColumn("HACYU", "SIZEPAT") OrElse FncSQL_write_Exec(strSQL) Then
 
                 strSQL = "ALTER TABLE HACYU   ADD (MPOS  NUMBER(2,0) DEFAULT 0 ) " & vbNewLine
 
@@ -419,7 +420,7 @@ Partial Public Class mFrmOracleTableUP64
     Private Function FncSITZM_TABLE_Check() As Boolean
 
         Dim blnRtn As Boolean = True
-        Dim strSQL As String = " SELECT SIZEPAT FROM SITZM WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT MPOS FROM SITZM WHERE ROWNUM = 1 "
 
         Try
 
@@ -448,7 +449,7 @@ Partial Public Class mFrmOracleTableUP64
 
             strSQL = "ALTER TABLE SITZM   ADD (SIZEPAT  NUMBER(3,0) DEFAULT 0 ) " & vbNewLine
 
-            If FncSQL_write_Exec(strSQL) Then
+            If FncCheckColumn("SITZM", "SIZEPAT") OrElse FncSQL_write_Exec(strSQL) Then
 
                 strSQL = "ALTER TABLE SITZM   ADD (MPOS  NUMBER(2,0) DEFAULT 0 ) " & vbNewLine
 
@@ -489,7 +490,7 @@ Partial Public Class mFrmOracleTableUP64
     Private Function FncSIPRM_TABLE_Check() As Boolean
 
         Dim blnRtn As Boolean = True
-        Dim strSQL As String = " SELECT SIZEPAT FROM SIPRM WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT MPOS FROM SIPRM WHERE ROWNUM = 1 "
 
         Try
 
@@ -518,7 +519,7 @@ Partial Public Class mFrmOracleTableUP64
 
             strSQL = "ALTER TABLE SIPRM   ADD (SIZEPAT  NUMBER(3,0) DEFAULT 0 ) " & vbNewLine
 
-            If FncSQL_write_Exec(strSQL) Then
+            If FncCheckColumn("SIPRM", "SIZEPAT") OrElse FncSQL_write_Exec(strSQL) Then
 
                 strSQL = "ALTER TABLE SIPRM   ADD (MPOS  NUMBER(2,0) DEFAULT 0 ) " & vbNewLine
 
