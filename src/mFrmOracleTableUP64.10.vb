@@ -492,12 +492,10 @@ Partial Public Class mFrmOracleTableUP64
 
 #Region "           営業にKYAKU追加"
     ''' <summary>
-    ''' Returns True whatever happens below; the outcome reaches the user only through
-    ''' lblEIGYO_KYAKU.
+    ''' Returns the result of the step below, which also shows it in lblEIGYO_KYAKU.
     ''' </summary>
     Private Function Fnc営業_KYAKU追加() As Boolean
-        Fnc営業_KYAKU追加 = True
-        Call Fnc営業_KYAKU追加_SUB()
+        Fnc営業_KYAKU追加 = Fnc営業_KYAKU追加_SUB()
 
     End Function
     Private Function Fnc営業_KYAKU追加_SUB() As Boolean
@@ -508,10 +506,10 @@ Partial Public Class mFrmOracleTableUP64
         '*****************************************************************
         '   営業 客数 存在チェック
         '*****************************************************************
-        strQUERY = " SELECT KYAKU1 FROM EIGYO WHERE ROWNUM = 1 "
+        strQUERY = " SELECT KYAKU2 FROM EIGYO WHERE ROWNUM = 1 "
 
-        ' Only KYAKU1 is read, so an EIGYO holding KYAKU1 without KYAKU2 shows Pass. If EIGYO
-        ' itself is missing, the ALTER fails and the label shows ＮＧ.
+        ' KYAKU2, added after KYAKU1, is read, so an EIGYO holding KYAKU1 without KYAKU2 gets
+        ' KYAKU2 added. If EIGYO itself is missing, the ALTER fails and the label shows ＮＧ.
         Try
             With mcmdMate
                 .CommandText = strQUERY
@@ -549,7 +547,7 @@ Partial Public Class mFrmOracleTableUP64
         ' NUMBER(11) takes whole numbers of up to 11 digits. If KYAKU1 is added but KYAKU2 fails,
         ' KYAKU1 stays, since each ALTER commits on its own.
         strQUERY = "ALTER TABLE EIGYO  ADD   (KYAKU1 NUMBER(11) DEFAULT 0 ) " & vbNewLine
-        If FncSQL_write_Exec(strQUERY) Then
+        If FncCheckColumn("EIGYO", "KYAKU1") OrElse FncSQL_write_Exec(strQUERY) Then
             strQUERY = "ALTER TABLE EIGYO  ADD   (KYAKU2 NUMBER(11) DEFAULT 0 ) " & vbNewLine
             If FncSQL_write_Exec(strQUERY) Then
             Else

@@ -511,7 +511,7 @@ Partial Public Class mFrmOracleTableUP64
 
         ' The SELECT fails when FBANKCD is missing, and any exception, not only a missing column,
         ' leads to the ALTER path. It needs no data to succeed, so an empty TENPO still passes.
-        Dim strSQL As String = " SELECT FBANKCD FROM TENPO WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT FSTENCD FROM TENPO WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -553,12 +553,12 @@ Partial Public Class mFrmOracleTableUP64
         Dim strSQL As String = ""
 
         ' DEFAULT 0 gives existing shop rows a value. FSTENCD is added only after FBANKCD
-        ' succeeds. Since only FBANKCD is probed, a run that adds FBANKCD but fails on FSTENCD
-        ' reports Pass the next time.
+        ' succeeds. FSTENCD is probed, so a run that adds FBANKCD but fails on FSTENCD is taken
+        ' up again the next time, skipping FBANKCD.
         strSQL = strSQL &
             "ALTER TABLE TENPO  ADD   (FBANKCD  NUMBER(4,0)  DEFAULT 0 ) " & ControlChars.CrLf
 
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("TENPO", "FBANKCD") OrElse FncSQL_write_Exec(strSQL) = True Then
 
             strSQL =
             "ALTER TABLE TENPO  ADD   (FSTENCD  NUMBER(5,0)  DEFAULT 0 ) " & ControlChars.CrLf
@@ -578,9 +578,9 @@ Partial Public Class mFrmOracleTableUP64
 
         Fnc店舗_振込先追加 = True
 
-        ' Only FBANK is probed, while FncTENPO_FURIKOMI_Create adds five columns. If one after
-        ' FBANK fails, the next run reports Pass without adding the rest.
-        Dim strSQL As String = " SELECT FBANK FROM TENPO WHERE ROWNUM = 1 "
+        ' FNAME, the last of the five columns that FncTENPO_FURIKOMI_Create adds, is probed. If one
+        ' before it fails, the next run adds the rest and skips those already there.
+        Dim strSQL As String = " SELECT FNAME FROM TENPO WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -625,20 +625,20 @@ Partial Public Class mFrmOracleTableUP64
         strSQL = strSQL &
             "ALTER TABLE TENPO  ADD   (FBANK VARCHAR2(30)  DEFAULT ' ' ) " & ControlChars.CrLf
 
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("TENPO", "FBANK") OrElse FncSQL_write_Exec(strSQL) = True Then
 
             strSQL =
             "ALTER TABLE TENPO  ADD   (FSTEN VARCHAR2(30)  DEFAULT ' ' ) " & ControlChars.CrLf
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("TENPO", "FSTEN") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL =
                 "ALTER TABLE TENPO  ADD   (KKUBN NUMBER(1,0)   DEFAULT 0   ) " & ControlChars.CrLf
 
-                If FncSQL_write_Exec(strSQL) = True Then
+                If FncCheckColumn("TENPO", "KKUBN") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                     strSQL =
                     "ALTER TABLE TENPO  ADD   (FKOZA NUMBER(10,0)  DEFAULT 0   ) " & ControlChars.CrLf
-                    If FncSQL_write_Exec(strSQL) = True Then
+                    If FncCheckColumn("TENPO", "FKOZA") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                         strSQL =
                         "ALTER TABLE TENPO  ADD   (FNAME VARCHAR2(30)  DEFAULT ' ' ) " & ControlChars.CrLf
@@ -763,9 +763,9 @@ Partial Public Class mFrmOracleTableUP64
         Fnc明細_カラー名称_サイズ名称追加 = True
 
 
-        ' Only COLOR in ZAITZ is probed. Unlike the other probes, no transaction is begun before
-        ' the add below.
-        Dim strSQL As String = " SELECT COLOR FROM ZAITZ WHERE ROWNUM = 1 "
+        ' SSIZE in OTNATZ, the last column added below, is probed. Unlike the other probes, no
+        ' transaction is begun before the add below.
+        Dim strSQL As String = " SELECT SSIZE FROM OTNATZ WHERE ROWNUM = 1 "
 
 
         Try

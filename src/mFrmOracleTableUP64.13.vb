@@ -7,8 +7,9 @@ Partial Public Class mFrmOracleTableUP64
     '★定数宣言
 
     ''' <summary>
-    ''' Adds COLOR and SSIZE to each listed table that lacks them. Only COLOR is probed, so a table
-    ''' that has COLOR counts as done and SSIZE is not checked. Returns False on the first failure
+    ''' Adds COLOR and SSIZE to each listed table that lacks them. SSIZE, added after COLOR, is
+    ''' probed, so a table that has it counts as done, and a COLOR already there is not added
+    ''' again. Returns False on the first failure
     ''' and leaves the remaining tables untouched.
     ''' </summary>
     Private Function Fnc明細_Colo_SSIZE_Create() As Boolean
@@ -39,7 +40,7 @@ Partial Public Class mFrmOracleTableUP64
             Me.lblColorSizeName.Refresh()
             ' The probe only asks whether the column can be selected. Any exception, not only a
             ' missing column, sends the table to the ALTER branch.
-            SQL = " SELECT COLOR FROM " & TBL_name & " WHERE ROWNUM = 1 "
+            SQL = " SELECT SSIZE FROM " & TBL_name & " WHERE ROWNUM = 1 "
             Try
                 With mcmdMate
                     .CommandText = SQL
@@ -55,7 +56,7 @@ Partial Public Class mFrmOracleTableUP64
                 ' Oracle fills existing rows with the default, so old rows get a single space
                 ' rather than NULL.
                 SQL = "ALTER TABLE " & TBL_name & " ADD (COLOR  VARCHAR2(10) DEFAULT ' ') " & vbCrLf
-                If FncSQL_write_Exec(SQL) = True Then
+                If FncCheckColumn(TBL_name, "COLOR") OrElse FncSQL_write_Exec(SQL) = True Then
                     SQL = "ALTER TABLE " & TBL_name & " ADD (SSIZE  VARCHAR2(10) DEFAULT ' ') " & vbCrLf
                     If FncSQL_write_Exec(SQL) = True Then
                         mtrnOracle.Commit()
@@ -326,8 +327,8 @@ Partial Public Class mFrmOracleTableUP64
     End Function
     Private Function Fnc為替_仕入先_追加() As Boolean
         Dim blnRes As Boolean = True
-        ' Only EXCOMP is probed, and when it exists EXHASU is taken to exist as well.
-        Dim SQL As String = " SELECT EXCOMP FROM SIIRE WHERE ROWNUM = 1 "
+        ' EXHASU, added after EXCOMP, is probed, so when it exists EXCOMP exists as well.
+        Dim SQL As String = " SELECT EXHASU FROM SIIRE WHERE ROWNUM = 1 "
         Try
 
             With mcmdMate
@@ -356,7 +357,7 @@ Partial Public Class mFrmOracleTableUP64
         Dim blnRes As Boolean = True
         Dim SQL As String = ""
         SQL = "ALTER TABLE SIIRE  ADD   (EXCOMP NUMBER(1) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("SIIRE", "EXCOMP") OrElse FncSQL_write_Exec(SQL) = True Then
             SQL = "ALTER TABLE SIIRE  ADD   (EXHASU NUMBER(2) DEFAULT 0 ) " & vbCrLf
             If FncSQL_write_Exec(SQL) = True Then
             Else
@@ -465,8 +466,8 @@ Partial Public Class mFrmOracleTableUP64
     End Function
     Private Function Fnc為替_仕入明細_追加() As Boolean
         Dim blnRes As Boolean = True
-        ' The WDKIN probe on SITZM also decides whether SIPRM gets its WDKIN column.
-        Dim SQL As String = " SELECT WDKIN  FROM SITZM WHERE ROWNUM = 1 "
+        ' SIPRM's WDKIN, the last column added, is probed, so it also covers the SITZM columns.
+        Dim SQL As String = " SELECT WDKIN  FROM SIPRM WHERE ROWNUM = 1 "
         Try
 
             With mcmdMate
@@ -495,9 +496,9 @@ Partial Public Class mFrmOracleTableUP64
         Dim blnRes As Boolean = True
         Dim SQL As String = ""
         SQL = "ALTER TABLE SITZM ADD   (WDKIN  NUMBER(11,2) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("SITZM", "WDKIN") OrElse FncSQL_write_Exec(SQL) = True Then
             SQL = "ALTER TABLE SITZM  ADD   (SENDFLAG NUMBER(2) DEFAULT 0 ) " & vbCrLf
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("SITZM", "SENDFLAG") OrElse FncSQL_write_Exec(SQL) = True Then
                 SQL = "ALTER TABLE SIPRM  ADD   (WDKIN NUMBER(11,2) DEFAULT 0 ) " & vbCrLf
                 If FncSQL_write_Exec(SQL) = True Then
 
@@ -514,8 +515,8 @@ Partial Public Class mFrmOracleTableUP64
     End Function
     Private Function Fnc為替_移動明細_追加() As Boolean
         Dim blnRes As Boolean = True
-        ' The SIDATE probe on IDOTZ also covers the columns added to IDOPR.
-        Dim SQL As String = " SELECT SIDATE  FROM IDOTZ WHERE ROWNUM = 1 "
+        ' IDOPR's SIMGYO, the last column added, is probed, so it also covers the IDOTZ columns.
+        Dim SQL As String = " SELECT SIMGYO  FROM IDOPR WHERE ROWNUM = 1 "
         Try
 
             With mcmdMate
@@ -543,19 +544,19 @@ Partial Public Class mFrmOracleTableUP64
         Dim blnRes As Boolean = True
         Dim SQL As String = ""
         SQL = "ALTER TABLE IDOTZ ADD   (SIDATE NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("IDOTZ", "SIDATE") OrElse FncSQL_write_Exec(SQL) = True Then
             SQL = "ALTER TABLE IDOTZ  ADD   (SISEQ    NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("IDOTZ", "SISEQ") OrElse FncSQL_write_Exec(SQL) = True Then
                 SQL = "ALTER TABLE IDOTZ  ADD   (SIMGYO  NUMBER(4,0) DEFAULT 0 ) " & vbCrLf
-                If FncSQL_write_Exec(SQL) = True Then
+                If FncCheckColumn("IDOTZ", "SIMGYO") OrElse FncSQL_write_Exec(SQL) = True Then
                     SQL = "ALTER TABLE IDOTZ  ADD   (SENDFLAG  NUMBER(2,0) DEFAULT 0 ) " & vbCrLf
-                    If FncSQL_write_Exec(SQL) = True Then
+                    If FncCheckColumn("IDOTZ", "SENDFLAG") OrElse FncSQL_write_Exec(SQL) = True Then
 
                         ' IDOPR receives SIDATE, SISEQ and SIMGYO but not SENDFLAG.
                         SQL = "ALTER TABLE IDOPR ADD   (SIDATE NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-                        If FncSQL_write_Exec(SQL) = True Then
+                        If FncCheckColumn("IDOPR", "SIDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                             SQL = "ALTER TABLE IDOPR  ADD   (SISEQ    NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-                            If FncSQL_write_Exec(SQL) = True Then
+                            If FncCheckColumn("IDOPR", "SISEQ") OrElse FncSQL_write_Exec(SQL) = True Then
                                 SQL = "ALTER TABLE IDOPR  ADD   (SIMGYO  NUMBER(4,0) DEFAULT 0 ) " & vbCrLf
                                 If FncSQL_write_Exec(SQL) = True Then
 

@@ -267,9 +267,9 @@ Partial Public Class mFrmOracleTableUP64
 
         FncTalrarix_KMF_ADD_SUB = True
 
-        ' Only KMF.KFLG is probed, the first column added below. Once it exists, NBRITU on KMF and
-        ' both SKMF columns are not revisited.
-        Dim strSQL As String = " SELECT KFLG FROM KMF WHERE ROWNUM = 1 "
+        ' SKMF.NBRITU is probed, the last column added below, so a run that stopped part way is
+        ' taken up again by the next.
+        Dim strSQL As String = " SELECT NBRITU FROM SKMF WHERE ROWNUM = 1 "
 
         Try
 
@@ -318,19 +318,19 @@ Partial Public Class mFrmOracleTableUP64
                 "ADD   ( KFLG  NUMBER(01,0) DEFAULT 0 )  " & _
                  vbCrLf
 
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("KMF", "KFLG") OrElse FncSQL_write_Exec(strSQL) = True Then
 
             strSQL = "ALTER TABLE KMF  " & _
                 "ADD   ( NBRITU  NUMBER(03,0) DEFAULT 0 )  " & _
                  vbCrLf
 
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("KMF", "NBRITU") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL = "ALTER TABLE SKMF  " & _
                 "ADD   ( KFLG  NUMBER(01,0) DEFAULT 0 )  " & _
                  vbCrLf
 
-                If FncSQL_write_Exec(strSQL) = True Then
+                If FncCheckColumn("SKMF", "KFLG") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                     strSQL = "ALTER TABLE SKMF  " & _
                     "ADD   ( NBRITU  NUMBER(03,0) DEFAULT 0 )  " & _

@@ -13,10 +13,10 @@ Partial Public Class mFrmOracleTableUP64
         ' is returned only when adding fails.
         Fnc銀行振込用追加_TENPO = True
 
-        ' Only FCODE is probed, so this step counts as done once FCODE exists, whatever the state
-        ' of FNAMEKANA, FBANKKANA and FSTENKANA. Any exception from the probe leads into the Catch
-        ' and the create path, not only a missing column.
-        Const subJHSNAME As String = " SELECT FCODE FROM TENPO WHERE ROWNUM = 1 "
+        ' FSTENKANA, the last column added, is probed, so this step counts as done once all four
+        ' exist. Any exception from the probe leads into the Catch and the create path, not only
+        ' a missing column.
+        Const subJHSNAME As String = " SELECT FSTENKANA FROM TENPO WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = subJHSNAME
@@ -58,11 +58,11 @@ Partial Public Class mFrmOracleTableUP64
         ' With DEFAULT, Oracle fills the new column in existing TENPO rows: 0 for FCODE and a
         ' single space for the text columns, so they do not start as NULL.
         w_sql = "ALTER TABLE TENPO  ADD   (FCODE NUMBER(10) DEFAULT 0 ) " & vbNewLine
-        If FncSQL_write_Exec(w_sql) = True Then
+        If FncCheckColumn("TENPO", "FCODE") OrElse FncSQL_write_Exec(w_sql) = True Then
             w_sql = "ALTER TABLE  TENPO   ADD    (FNAMEKANA   VARCHAR2(40) DEFAULT ' ') " & vbNewLine
-            If FncSQL_write_Exec(w_sql) = True Then
+            If FncCheckColumn("TENPO", "FNAMEKANA") OrElse FncSQL_write_Exec(w_sql) = True Then
                 w_sql = "ALTER TABLE  TENPO   ADD    (FBANKKANA   VARCHAR2(15) DEFAULT ' ') " & vbNewLine
-                If FncSQL_write_Exec(w_sql) = True Then
+                If FncCheckColumn("TENPO", "FBANKKANA") OrElse FncSQL_write_Exec(w_sql) = True Then
                     w_sql = "ALTER TABLE  TENPO   ADD    (FSTENKANA   VARCHAR2(15) DEFAULT ' ') " & vbNewLine
                     If FncSQL_write_Exec(w_sql) = True Then
                     Else
@@ -319,9 +319,9 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc顧客_携帯関係追加() As Boolean
         Fnc顧客_携帯関係追加 = True
 
-        ' Selecting PID throws when either KMF or its PID column is absent. PASSWORD and the SKMF
-        ' columns are not checked on their own.
-        Const subKMF_PID As String = " SELECT PID FROM KMF WHERE ROWNUM = 1 "
+        ' Selecting SKMF.PASSWORD, the last column added, throws when it or SKMF is absent; the
+        ' columns added before it are skipped when an earlier run added them.
+        Const subKMF_PID As String = " SELECT PASSWORD FROM SKMF WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = subKMF_PID
@@ -355,11 +355,11 @@ Partial Public Class mFrmOracleTableUP64
         ' The order is KMF.PID, KMF.PASSWORD, SKMF.PID, SKMF.PASSWORD. The first failing ALTER
         ' stops the chain.
         w_Sql = "ALTER TABLE KMF  ADD    ( PID VARCHAR2(20) DEFAULT '' ) " & vbNewLine
-        If FncSQL_write_Exec(w_Sql) = True Then
+        If FncCheckColumn("KMF", "PID") OrElse FncSQL_write_Exec(w_Sql) = True Then
             w_Sql = "ALTER TABLE KMF  ADD    ( PASSWORD  VARCHAR2(10) DEFAULT '' ) " & vbNewLine
-            If FncSQL_write_Exec(w_Sql) = True Then
+            If FncCheckColumn("KMF", "PASSWORD") OrElse FncSQL_write_Exec(w_Sql) = True Then
                 w_Sql = "ALTER TABLE SKMF  ADD    ( PID VARCHAR2(20) DEFAULT '' ) " & vbNewLine
-                If FncSQL_write_Exec(w_Sql) = True Then
+                If FncCheckColumn("SKMF", "PID") OrElse FncSQL_write_Exec(w_Sql) = True Then
                     w_Sql = "ALTER TABLE SKMF  ADD    ( PASSWORD  VARCHAR2(10) DEFAULT '' ) " & vbNewLine
                     If FncSQL_write_Exec(w_Sql) = True Then
                     Else
@@ -386,7 +386,7 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc顧客_累積ポイント追加() As Boolean
         Fnc顧客_累積ポイント追加 = True
 
-        Const subKMF_PID As String = " SELECT RPOINT FROM KMF WHERE ROWNUM = 1 "
+        Const subKMF_PID As String = " SELECT RPOINT FROM SKMF WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = subKMF_PID
@@ -420,7 +420,7 @@ Partial Public Class mFrmOracleTableUP64
         ' KMF is altered before SKMF. If the SKMF ALTER fails, KMF keeps RPOINT, and the next
         ' run's probe on KMF reports Pass.
         w_Sql = "ALTER TABLE KMF  ADD    ( RPOINT  NUMBER(9,0)  DEFAULT 0 ) " & vbNewLine
-        If FncSQL_write_Exec(w_Sql) = True Then
+        If FncCheckColumn("KMF", "RPOINT") OrElse FncSQL_write_Exec(w_Sql) = True Then
             w_Sql = "ALTER TABLE SKMF  ADD    ( RPOINT  NUMBER(9,0)  DEFAULT 0 ) " & vbNewLine
             If FncSQL_write_Exec(w_Sql) = True Then
             Else
@@ -710,9 +710,9 @@ Partial Public Class mFrmOracleTableUP64
 
         Fncラベル_表示名称追加 = True
 
-        ' HNAME is the only column probed. PKUBN, TYUUI and LSYU are taken as present whenever
-        ' HNAME is.
-        Const subLBDATA_Hname As String = " SELECT HNAME FROM LBDATA WHERE ROWNUM = 1 "
+        ' LSYU, the last column added, is probed, so HNAME, PKUBN and TYUUI are present whenever
+        ' it is.
+        Const subLBDATA_Hname As String = " SELECT LSYU FROM LBDATA WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = subLBDATA_Hname
@@ -748,11 +748,11 @@ Partial Public Class mFrmOracleTableUP64
         Dim w_Sql As String
         ' Existing rows get a single space in HNAME, PKUBN and TYUUI and 0 in LSYU, not NULL.
         w_Sql = "ALTER TABLE LBDATA  ADD   (HNAME VARCHAR2(40)  DEFAULT ' ' ) " & vbNewLine
-        If FncSQL_write_Exec(w_Sql) = True Then
+        If FncCheckColumn("LBDATA", "HNAME") OrElse FncSQL_write_Exec(w_Sql) = True Then
             w_Sql = "ALTER TABLE LBDATA  ADD   (PKUBN VARCHAR2(20)  DEFAULT ' ' ) " & vbNewLine
-            If FncSQL_write_Exec(w_Sql) = True Then
+            If FncCheckColumn("LBDATA", "PKUBN") OrElse FncSQL_write_Exec(w_Sql) = True Then
                 w_Sql = "ALTER TABLE LBDATA  ADD   (TYUUI VARCHAR2(96)   DEFAULT ' '   ) " & vbNewLine
-                If FncSQL_write_Exec(w_Sql) = True Then
+                If FncCheckColumn("LBDATA", "TYUUI") OrElse FncSQL_write_Exec(w_Sql) = True Then
                     w_Sql = "ALTER TABLE LBDATA  ADD   (LSYU NUMBER(1,0)  DEFAULT 0   ) " & vbNewLine
                     If FncSQL_write_Exec(w_Sql) = True Then
                     Else

@@ -60,16 +60,16 @@ Partial Public Class mFrmOracleTableUP64
 #Region "送信フラグ"
 
     ''' <summary>
-    ''' Adds SENDFLAG to URTZM and URPRM when URTZM lacks it. Returns False only when the add fails,
+    ''' Adds SENDFLAG to URTZM and URPRM when URPRM lacks it. Returns False only when the add fails,
     ''' and that stops every step after this one in the chain.
     ''' </summary>
     Private Function FncURTZM_SENDFLAG_追加() As Boolean
 
         Dim blnRtn As Boolean = True
-        ' Only URTZM is probed, so URPRM is assumed to have SENDFLAG whenever URTZM does. ROWNUM =
+        ' URPRM, altered after URTZM, is probed, so URTZM has SENDFLAG whenever URPRM does. ROWNUM =
         ' 1 keeps the probe to one row. An empty table still passes, because only the column name
         ' has to resolve.
-        Dim strSQL As String = " SELECT SENDFLAG FROM URTZM WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT SENDFLAG FROM URPRM WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -88,7 +88,8 @@ Partial Public Class mFrmOracleTableUP64
         Catch ex As Exception
             ' The transaction is opened only on the path where the column must be added. It is
             ' committed only when both ALTER statements succeed. In Oracle each ALTER TABLE
-            ' commits on its own, so a failure on URPRM leaves the URTZM column already in place.
+            ' commits on its own, so a failure on URPRM leaves the URTZM column already in place, and
+            ' the next run skips it.
             mtrnOracle = mcnnMate.BeginTransaction()
             If FncURTZM_SENDFLAG_Create() = True Then
                 lblURTZM_SENDFLAG.Text = "ＯＫ"
@@ -108,8 +109,8 @@ Partial Public Class mFrmOracleTableUP64
     End Function
 
     ''' <summary>
-    ''' URTZM is altered first, and URPRM only if that succeeded. The result is True only when both
-    ''' ALTER statements report success.
+    ''' URTZM is altered first, unless it has SENDFLAG already, and URPRM only if that succeeded. The
+    ''' result is True only when both tables end with the column.
     ''' </summary>
     Private Function FncURTZM_SENDFLAG_Create() As Boolean
 
@@ -118,7 +119,7 @@ Partial Public Class mFrmOracleTableUP64
         ' there. NUMBER(2,0) holds whole numbers from -99 to 99.
         Dim strSQL As String = "ALTER TABLE URTZM  ADD   (SENDFLAG NUMBER(2,0) DEFAULT 0 ) " & vbCrLf
 
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("URTZM", "SENDFLAG") OrElse FncSQL_write_Exec(strSQL) = True Then
             ' Runs only after URTZM was altered, so URPRM never gets the column on its own.
             strSQL = "ALTER TABLE URPRM  ADD   (SENDFLAG NUMBER(2,0) DEFAULT 0 ) " & vbCrLf
             If FncSQL_write_Exec(strSQL) = False Then

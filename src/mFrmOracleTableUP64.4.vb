@@ -541,11 +541,10 @@ Partial Public Class mFrmOracleTableUP64
         ' fixed order: TENPO, then SIIRE, then SYOHN.
         FncBRILALIO_MasterTABLE_ADD = True
         Dim strSQL As String
-        ' Only HTENPO is probed, and its presence is taken to mean all seven TENPO columns exist.
-        ' If an earlier run stopped after HTENPO, the remaining columns are never added. If HTENPO
-        ' is missing but a later column already exists, that column's ALTER fails and this step
-        ' shows ＮＧ.
-        strSQL = " SELECT HTENPO FROM TENPO WHERE ROWNUM = 1 "
+        ' SYUKEI, the last of the seven TENPO columns added, is probed, so its presence means all
+        ' seven exist. If an earlier run stopped part way, the columns it added are skipped and
+        ' the rest are added.
+        strSQL = " SELECT SYUKEI FROM TENPO WHERE ROWNUM = 1 "
         Try
             mcmdMate.CommandText = strSQL
             mcmdMate.Connection = mcnnMate
@@ -575,8 +574,8 @@ Partial Public Class mFrmOracleTableUP64
         ' when both earlier steps did. After a failure, the later labels keep their previous text
         ' and the function returns False.
         If FncBRILALIO_MasterTABLE_ADD = True Then
-            ' GRUP2 is the only SIIRE column probed, so its presence alone decides Pass.
-            strSQL = " SELECT GRUP2 FROM SIIRE WHERE ROWNUM = 1 "
+            ' SYUKEI, the last SIIRE column added, is probed, so its presence decides Pass.
+            strSQL = " SELECT SYUKEI FROM SIIRE WHERE ROWNUM = 1 "
             Try
                 mcmdMate.CommandText = strSQL
                 mcmdMate.Connection = mcnnMate
@@ -638,9 +637,9 @@ Partial Public Class mFrmOracleTableUP64
         Dim strSQL As String = ""
 
         ' Each column is added by its own ALTER TABLE. Oracle commits every DDL statement as it
-        ' runs, so columns added before a failing step stay in the table. HTENPO goes first
-        ' because it is the column the caller probes; once it exists, the caller shows Pass and
-        ' these steps are not run again.
+        ' runs, so columns added before a failing step stay in the table, and the next run skips
+        ' them. SYUKEI goes last because it is the column the caller probes; once it exists, the
+        ' caller shows Pass and these steps are not run again.
         strSQL = "ALTER TABLE TENPO " _
         & " ADD " _
         & " ( " _
@@ -648,7 +647,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ) " & vbNewLine
         ' The function stops at the first ALTER that fails, and the later columns are not
         ' attempted.
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "HTENPO") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If
@@ -657,7 +656,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ( " _
         & "SCD NUMBER(5,0) DEFAULT 0" _
         & " ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "SCD") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If
@@ -666,7 +665,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ( " _
         & "SARARI NUMBER(9,0) DEFAULT 0" _
         & " ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "SARARI") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If
@@ -675,7 +674,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ( " _
         & "TSARARI NUMBER(9,0) DEFAULT 0" _
         & " ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "TSARARI") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If
@@ -684,7 +683,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ( " _
         & "HZAIKO NUMBER(9,0) DEFAULT 0" _
         & " ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "HZAIKO") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If
@@ -693,7 +692,7 @@ Partial Public Class mFrmOracleTableUP64
         & " ( " _
         & "MZAIKO NUMBER(9,0) DEFAULT 0" _
         & " ) " & vbNewLine
-        If FncSQL_write_Exec(strSQL) = False Then
+        If FncCheckColumn("TENPO", "MZAIKO") = False AndAlso FncSQL_write_Exec(strSQL) = False Then
             FncBRILALIO_TenpoTABLE_ADD_GO = False
             Exit Function
         End If

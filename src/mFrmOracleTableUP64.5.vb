@@ -12,8 +12,7 @@ Partial Public Class mFrmOracleTableUP64
     ''' </summary>
     Private Function FncBRILALIO_SiireTABLE_ADD_GO() As Boolean
         ' Adds five columns to SIIRE one at a time and stops at the first statement that fails.
-        ' Oracle rejects an ADD for a column that already exists, so a second run returns False at
-        ' GRUP2.
+        ' A column that an earlier run added is skipped, so a second run adds only the rest.
         FncBRILALIO_SiireTABLE_ADD_GO = True
         Dim strSQL As String = ""
 
@@ -22,14 +21,14 @@ Partial Public Class mFrmOracleTableUP64
         ' existing rows read 0 rather than null.
         strSQL = "ALTER TABLE SIIRE " & _
                  " ADD  ( GRUP2 NUMBER(2,0) DEFAULT 0 ) " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("SIIRE", "GRUP2") OrElse FncSQL_write_Exec(strSQL) = True Then
         Else
             Return False
         End If
 
         strSQL = "ALTER TABLE SIIRE " & _
                  " ADD  ( GRUP1 NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("SIIRE", "GRUP1") OrElse FncSQL_write_Exec(strSQL) = True Then
         Else
             Return False
         End If
@@ -37,14 +36,14 @@ Partial Public Class mFrmOracleTableUP64
 
         strSQL = "ALTER TABLE SIIRE " & _
                  " ADD  ( GRUP NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("SIIRE", "GRUP") OrElse FncSQL_write_Exec(strSQL) = True Then
         Else
             Return False
         End If
 
         strSQL = "ALTER TABLE SIIRE " & _
                  " ADD  ( TANTO NUMBER(5,0) DEFAULT 0 ) " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("SIIRE", "TANTO") OrElse FncSQL_write_Exec(strSQL) = True Then
         Else
             Return False
         End If
@@ -580,14 +579,14 @@ Partial Public Class mFrmOracleTableUP64
     End Function
 
     ''' <summary>
-    ''' Probes TAGTR.CM1 and, when the probe throws, adds CM1, CM2 and TEIKA. Only CM1 is probed, so
-    ''' once CM1 exists, CM2 and TEIKA are never attempted again.
+    ''' Probes TAGTR.TEIKA and, when the probe throws, adds CM1, CM2 and TEIKA. TEIKA is added last,
+    ''' so a run that stopped part way is taken up again, skipping the columns already there.
     ''' </summary>
     Private Function FncタグＴＲ_CM追加_SUB() As Boolean
         FncタグＴＲ_CM追加_SUB = True
 
 
-        Dim strSQL As String = " SELECT CM1 FROM TAGTR WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT TEIKA FROM TAGTR WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = strSQL
@@ -622,11 +621,11 @@ Partial Public Class mFrmOracleTableUP64
         ' 999999999.99.
         strSQL = "ALTER TABLE TAGTR " & _
                                  " ADD   ( CM1 NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("TAGTR", "CM1") OrElse FncSQL_write_Exec(strSQL) = True Then
 
             strSQL = "ALTER TABLE TAGTR " & _
                      " ADD   ( CM2 NUMBER(4,0) DEFAULT 0 ) " + vbNewLine
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("TAGTR", "CM2") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL = "ALTER TABLE TAGTR " & _
                          " ADD   ( TEIKA NUMBER(11,2) DEFAULT 0 ) " + vbNewLine
@@ -814,14 +813,14 @@ Partial Public Class mFrmOracleTableUP64
 
     End Function
     ''' <summary>
-    ''' Probes KMF.POINTNOR. The add step gives KMF and then SKMF the columns POINTNOR and MYCARD.
+    ''' Probes SKMF.MYCARD. The add step gives KMF and then SKMF the columns POINTNOR and MYCARD.
     ''' </summary>
     Private Function FncSelreNo_KMF_ADD_SUB() As Boolean
 
 
         FncSelreNo_KMF_ADD_SUB = True
 
-        Dim strSQL As String = " SELECT POINTNOR FROM KMF WHERE ROWNUM = 1 "
+        Dim strSQL As String = " SELECT MYCARD FROM SKMF WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -856,14 +855,14 @@ Partial Public Class mFrmOracleTableUP64
         Dim strSQL As String
         strSQL = "ALTER TABLE KMF " & _
                          " ADD   ( POINTNOR  NUMBER(08,0) DEFAULT 0 )  " + vbNewLine
-        If FncSQL_write_Exec(strSQL) = True Then
+        If FncCheckColumn("KMF", "POINTNOR") OrElse FncSQL_write_Exec(strSQL) = True Then
             strSQL = "ALTER TABLE KMF " & _
                      " ADD   ( MYCARD   NUMBER(03,0) DEFAULT 0 )  " + vbNewLine
-            If FncSQL_write_Exec(strSQL) = True Then
+            If FncCheckColumn("KMF", "MYCARD") OrElse FncSQL_write_Exec(strSQL) = True Then
 
                 strSQL = "ALTER TABLE SKMF " & _
                          " ADD   ( POINTNOR  NUMBER(08,0) DEFAULT 0 )  " + vbNewLine
-                If FncSQL_write_Exec(strSQL) = True Then
+                If FncCheckColumn("SKMF", "POINTNOR") OrElse FncSQL_write_Exec(strSQL) = True Then
                     strSQL = "ALTER TABLE SKMF " & _
                              " ADD   ( MYCARD   NUMBER(03,0) DEFAULT 0 )  " + vbNewLine
                     If FncSQL_write_Exec(strSQL) = True Then

@@ -229,8 +229,8 @@ Partial Public Class mFrmOracleTableUP64
 
     Private Function Fnc仕入先_値引期間追加() As Boolean
         Fnc仕入先_値引期間追加 = True
-        ' Only NDATES is probed; NDATEE is not checked when NDATES exists.
-        Dim P_strSQL As String = " SELECT NDATES FROM SIIRE WHERE ROWNUM = 1 "
+        ' NDATEE, added after NDATES, is probed, so NDATES exists whenever it does.
+        Dim P_strSQL As String = " SELECT NDATEE FROM SIIRE WHERE ROWNUM = 1 "
 
         Try
             With mcmdMate
@@ -263,9 +263,9 @@ Partial Public Class mFrmOracleTableUP64
         Dim P_strSQL As String = ""
 
         ' NDATES is added before NDATEE. Each ADD is its own DDL statement and Oracle commits it
-        ' as it runs, so if the second fails, the first column remains.
+        ' as it runs, so if the second fails, the first column remains and the next run skips it.
         P_strSQL = "ALTER TABLE SIIRE ADD (NDATES  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(P_strSQL) = True Then
+        If FncCheckColumn("SIIRE", "NDATES") OrElse FncSQL_write_Exec(P_strSQL) = True Then
             P_strSQL = "ALTER TABLE SIIRE ADD (NDATEE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
             If FncSQL_write_Exec(P_strSQL) = True Then
             Else
@@ -278,8 +278,8 @@ Partial Public Class mFrmOracleTableUP64
 
     Private Function Fnc仕入先_支払予定日追加() As Boolean
         Fnc仕入先_支払予定日追加 = True
-        ' Only SITE1 is probed; SITE2 to SITE6 are not checked when SITE1 exists.
-        Dim P_strSQL As String = " SELECT SITE1 FROM SIIRE WHERE ROWNUM = 1 "
+        ' SITE6, added last, is probed, so SITE1 to SITE5 exist whenever it does.
+        Dim P_strSQL As String = " SELECT SITE6 FROM SIIRE WHERE ROWNUM = 1 "
         Try
             With mcmdMate
                 .CommandText = P_strSQL
@@ -308,18 +308,19 @@ Partial Public Class mFrmOracleTableUP64
         FncSIIRE_SITE_Create = True
 
         ' SITE1 to SITE6 are added one statement at a time, in order. The chain stops at the first
-        ' failure, and the columns added before it remain because each ALTER commits on its own.
+        ' failure, and the columns added before it remain because each ALTER commits on its own;
+        ' the next run skips them.
         ' NUMBER(3,0) holds whole values up to 999.
         Dim P_strSQL As String = "ALTER TABLE SIIRE    ADD    (SITE1  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(P_strSQL) = True Then
+        If FncCheckColumn("SIIRE", "SITE1") OrElse FncSQL_write_Exec(P_strSQL) = True Then
             P_strSQL = "ALTER TABLE SIIRE    ADD    (SITE2  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
-            If FncSQL_write_Exec(P_strSQL) = True Then
+            If FncCheckColumn("SIIRE", "SITE2") OrElse FncSQL_write_Exec(P_strSQL) = True Then
                 P_strSQL = "ALTER TABLE SIIRE    ADD    (SITE3  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
-                If FncSQL_write_Exec(P_strSQL) = True Then
+                If FncCheckColumn("SIIRE", "SITE3") OrElse FncSQL_write_Exec(P_strSQL) = True Then
                     P_strSQL = "ALTER TABLE SIIRE    ADD    (SITE4  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
-                    If FncSQL_write_Exec(P_strSQL) = True Then
+                    If FncCheckColumn("SIIRE", "SITE4") OrElse FncSQL_write_Exec(P_strSQL) = True Then
                         P_strSQL = "ALTER TABLE SIIRE    ADD    (SITE5  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
-                        If FncSQL_write_Exec(P_strSQL) = True Then
+                        If FncCheckColumn("SIIRE", "SITE5") OrElse FncSQL_write_Exec(P_strSQL) = True Then
                             P_strSQL = "ALTER TABLE SIIRE    ADD    (SITE6  NUMBER(3,0) DEFAULT 0 ) " & vbCrLf
                             If FncSQL_write_Exec(P_strSQL) = True Then
                             Else

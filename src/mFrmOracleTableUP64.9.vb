@@ -15,9 +15,9 @@ Partial Public Class mFrmOracleTableUP64
 
         SQL = " SELECT "
         SQL = SQL & " MEMO"
-        SQL = SQL & " FROM SYOHN "
+        SQL = SQL & " FROM SYOHNPR "
         ' Only the error raised when MEMO is absent is meant to reach the Catch branch. The reader
-        ' is never read, so an empty SYOHN still passes, because ROWNUM = 1 just returns no row.
+        ' is never read, so an empty SYOHNPR still passes, because ROWNUM = 1 just returns no row.
         ' Any other error from this query also leads into the ALTER statements.
         SQL = SQL & " WHERE ROWNUM = 1 "
 
@@ -39,8 +39,8 @@ Partial Public Class mFrmOracleTableUP64
             ' altered keep the new column.
             mtrnOracle = mcnnMate.BeginTransaction
 
-            ' Only SYOHN is probed. If SYOHN was altered but SSYOHN or SYOHNPR failed, the next
-            ' run finds MEMO on SYOHN and reports Pass without touching the other two tables.
+            ' SYOHNPR, altered last, is probed. If SYOHN was altered but SSYOHN or SYOHNPR failed,
+            ' the next run adds MEMO to the tables that still lack it.
             If FncSYOHN_MEMO_Create() = True Then
                 lblSyohn_Memo.Text = "ＯＫ"
                 ' The Commit and the log line run only when every ALTER succeeded. The NG path
@@ -71,12 +71,12 @@ Partial Public Class mFrmOracleTableUP64
         '***********************************
         SQL = "ALTER TABLE SYOHN  ADD    (MEMO  VARCHAR2(50) DEFAULT ' ') " & vbCrLf
         ' Rows already in the table receive a single space as their MEMO value rather than NULL.
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("SYOHN", "MEMO") OrElse FncSQL_write_Exec(SQL) = True Then
             '***********************************
             ' SSYOHN テーブル
             '***********************************
             SQL = "ALTER TABLE SSYOHN  ADD    (MEMO  VARCHAR2(50) DEFAULT ' ') " & vbCrLf
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("SSYOHN", "MEMO") OrElse FncSQL_write_Exec(SQL) = True Then
                 '***********************************
                 ' SYOHNPR テーブル
                 '***********************************
@@ -344,8 +344,8 @@ Partial Public Class mFrmOracleTableUP64
         Dim SQL As String
 
         SQL = " SELECT "
-        SQL = SQL & " HTDATE"
-        SQL = SQL & " FROM SYOHN "
+        SQL = SQL & " SMDATE"
+        SQL = SQL & " FROM SYOHNPR "
         SQL = SQL & " WHERE ROWNUM = 1 "
 
         Try
@@ -390,26 +390,25 @@ Partial Public Class mFrmOracleTableUP64
         ' SYOHN テーブル
         '***********************************
         SQL = "ALTER TABLE SYOHN  ADD    ( HTDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-        ' The probe looks only for HTDATE on SYOHN, so SMDATE is always added together with HTDATE
-        ' on each table and is never checked alone. NUMBER(8,0) holds eight whole digits and
-        ' existing rows get 0.
-        If FncSQL_write_Exec(SQL) = True Then
+        ' The probe looks for SMDATE on SYOHNPR, the last column added; a column that an earlier
+        ' run added is skipped. NUMBER(8,0) holds eight whole digits and existing rows get 0.
+        If FncCheckColumn("SYOHN", "HTDATE") OrElse FncSQL_write_Exec(SQL) = True Then
             SQL = "ALTER TABLE SYOHN  ADD    ( SMDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
 
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("SYOHN", "SMDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                 '***********************************
                 ' SSYOHN テーブル
                 '***********************************
                 SQL = "ALTER TABLE SSYOHN  ADD    ( HTDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-                If FncSQL_write_Exec(SQL) = True Then
+                If FncCheckColumn("SSYOHN", "HTDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                     SQL = "ALTER TABLE SSYOHN  ADD    ( SMDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
 
-                    If FncSQL_write_Exec(SQL) = True Then
+                    If FncCheckColumn("SSYOHN", "SMDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                         '***********************************
                         ' SYOHNPR テーブル
                         '***********************************
                         SQL = "ALTER TABLE SYOHNPR  ADD    ( HTDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-                        If FncSQL_write_Exec(SQL) = True Then
+                        If FncCheckColumn("SYOHNPR", "HTDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                             SQL = "ALTER TABLE SYOHNPR  ADD    ( SMDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
 
                             If FncSQL_write_Exec(SQL) = False Then
@@ -454,7 +453,7 @@ Partial Public Class mFrmOracleTableUP64
 
         SQL = " SELECT "
         SQL = SQL & " KDATE"
-        SQL = SQL & " FROM SYOHN "
+        SQL = SQL & " FROM SYOHNPR "
         SQL = SQL & " WHERE ROWNUM = 1 "
 
         Try
@@ -497,12 +496,12 @@ Partial Public Class mFrmOracleTableUP64
         ' SYOHN テーブル
         '***********************************
         SQL = "ALTER TABLE SYOHN  ADD    ( KDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("SYOHN", "KDATE") OrElse FncSQL_write_Exec(SQL) = True Then
             '***********************************
             ' SSYOHN テーブル
             '***********************************
             SQL = "ALTER TABLE SSYOHN  ADD    ( KDATE  NUMBER(8,0) DEFAULT 0 ) " & vbCrLf
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("SSYOHN", "KDATE") OrElse FncSQL_write_Exec(SQL) = True Then
                 '***********************************
                 ' SYOHNPR テーブル
                 '***********************************
@@ -536,7 +535,7 @@ Partial Public Class mFrmOracleTableUP64
 
         SQL = " SELECT "
         SQL = SQL & " GAZOU"
-        SQL = SQL & " FROM SYOHN "
+        SQL = SQL & " FROM SYOHNPR "
         SQL = SQL & " WHERE ROWNUM = 1 "
 
         Try
@@ -579,13 +578,13 @@ Partial Public Class mFrmOracleTableUP64
         ' SYOHN テーブル
         '***********************************
         SQL = "ALTER TABLE SYOHN  ADD    (GAZOU  VARCHAR2(30) DEFAULT ' ') " & vbCrLf
-        If FncSQL_write_Exec(SQL) = True Then
+        If FncCheckColumn("SYOHN", "GAZOU") OrElse FncSQL_write_Exec(SQL) = True Then
 
             '***********************************
             ' SSYOHN テーブル
             '***********************************
             SQL = "ALTER TABLE SSYOHN  ADD    (GAZOU  VARCHAR2(30) DEFAULT ' ') " & vbCrLf
-            If FncSQL_write_Exec(SQL) = True Then
+            If FncCheckColumn("SSYOHN", "GAZOU") OrElse FncSQL_write_Exec(SQL) = True Then
 
                 '***********************************
                 ' SYOHNPR テーブル

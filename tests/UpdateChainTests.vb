@@ -94,14 +94,14 @@ Public Class UpdateChainTests
         Assert.Contains("lblTAGTR_Tenpo=店舗５桁対応完了しました。", Printed(strOut, "label"))
 
         ' IDOPR, the fourth table that the 石丸 step adds CLASS to, is a view; the steps before that alter it find theirs done.
-        FreshDatabase("ALTER TABLE SYOHN ALTER COLUMN KISETU TYPE NUMERIC(4)", "ALTER TABLE IDOTZ ADD COLUMN SIDATE NUMERIC(8)",
-                      "ALTER TABLE IDOPR RENAME TO IDOPR0", "ALTER TABLE IDOPR0 ADD COLUMN COLOR VARCHAR(10)", "CREATE VIEW IDOPR AS SELECT * FROM IDOPR0")
+        FreshDatabase("ALTER TABLE SYOHN ALTER COLUMN KISETU TYPE NUMERIC(4)", "ALTER TABLE IDOPR RENAME TO IDOPR0",
+                      "ALTER TABLE IDOPR0 ADD COLUMN SSIZE VARCHAR(10), ADD COLUMN SIMGYO NUMERIC(4)", "CREATE VIEW IDOPR AS SELECT * FROM IDOPR0")
         strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
         Assert.Contains("lblTalrarix=ＮＧ_T", Printed(strOut, "label"))
         Assert.Contains("lblSelreno=ＯＫ", Printed(strOut, "label"))
 
-        ' KMF is a view, so its two columns fail; SKMF's, added after them, do not hide that.
-        FreshDatabase("ALTER TABLE KMF RENAME TO KMF0", "ALTER TABLE KMF0 ADD COLUMN PID VARCHAR(20), ADD COLUMN RPOINT NUMERIC(9)", "CREATE VIEW KMF AS SELECT * FROM KMF0")
+        ' KMF is a view, so its two columns fail; SKMF's, added after them, do not hide that. The steps before find theirs done.
+        FreshDatabase("ALTER TABLE KMF RENAME TO KMF0", "CREATE VIEW KMF AS SELECT * FROM KMF0", "ALTER TABLE SKMF ADD COLUMN PASSWORD VARCHAR(10), ADD COLUMN RPOINT NUMERIC(9)")
         strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
         Assert.Contains("lblKFM_Add_URIZAN_MEMO2=ＮＧ", Printed(strOut, "label"))
     End Sub
