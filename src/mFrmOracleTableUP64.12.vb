@@ -393,7 +393,7 @@ Partial Public Class mFrmOracleTableUP64
         ' ALL_TAB_COLUMNS is not filtered by owner, and only the first row read is used. No row
         ' leaves intKeta at 0, which takes the widening path. A NULL DATA_PRECISION cannot convert
         ' to Integer, so it throws and is reported through the Catch below.
-        Dim strSQL As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SYOHN' AND column_name = 'KISETU'"
+        Dim strSQL As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'TRTZM' AND column_name = 'KISETU'"
 
         Try
             With mcmdMate
@@ -409,8 +409,8 @@ Partial Public Class mFrmOracleTableUP64
             End With
             drdMate.Close()
 
-            ' Only SYOHN is measured. At precision 4, all eighteen tables are taken as already
-            ' widened.
+            ' Only TRTZM, widened last, is measured. At precision 4, all eighteen tables are taken
+            ' as already widened.
             If intKeta = 4 Then
 
                 Me.lblKISETU4.Text = "Pass"
@@ -442,8 +442,8 @@ Partial Public Class mFrmOracleTableUP64
         ' Bound 17 gives eighteen entries, 0 to 17, matching the loop below.
         Dim T_NAME(17) As String
 
-        ' SYOHN is altered first and is the only table the check reads. If a later table fails,
-        ' the next run sees precision 4, reports Pass and does not revisit the remaining tables.
+        ' TRTZM is altered last and is the only table the check reads. If an earlier table fails,
+        ' the next run widens all eighteen again; a table already at 4 digits stays so.
         T_NAME(0) = "SYOHN"
         T_NAME(1) = "YOSAN"
         T_NAME(2) = "HINBAN"

@@ -139,7 +139,7 @@ Partial Public Class mFrmOracleTableUP64
         Dim w_column_len As Integer
         ' DATA_PRECISION is the declared digit count, e.g. 5 for NUMBER(5) or 3 for NUMBER(3). If
         ' no row matches, w_column_len stays 0 and the update is attempted.
-        Const subKMF_PID As String = "SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'KMF' AND column_name = 'BKKUBN'"
+        Const subKMF_PID As String = "SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SKMF' AND column_name = 'BKKUBN'"
 
         Try
             With mcmdMate

@@ -550,10 +550,10 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc仕入売価桁数拡張() As Boolean
         Dim P_intLeng As Integer
         Fnc仕入売価桁数拡張 = True
-        ' Reads the declared precision of SITZM.UKIN from ALL_TAB_COLUMNS. The filter names no
-        ' owner, so a SITZM in any visible schema can answer, and only the first row returned is
+        ' Reads the declared precision of SIPRM.UKINN from ALL_TAB_COLUMNS. The filter names no
+        ' owner, so a SIPRM in any visible schema can answer, and only the first row returned is
         ' used.
-        Dim P_strSQL As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SITZM' AND column_name = 'UKIN'"
+        Dim P_strSQL As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SIPRM' AND column_name = 'UKINN'"
 
         Try
             With mcmdMate
@@ -572,7 +572,7 @@ Partial Public Class mFrmOracleTableUP64
             End With
             drdMate.Close()
             ' 11 is the precision the widening sets, so a column already at 11 counts as done.
-            ' Only SITZM.UKIN is checked, and it stands for all six columns widened below.
+            ' Only SIPRM.UKINN, widened last, is checked, and it stands for all six columns below.
             If P_intLeng = 11 Then
                 lbl仕入明細売価桁数拡張.Text = "Pass"
                 Exit Function

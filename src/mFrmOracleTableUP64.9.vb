@@ -108,7 +108,7 @@ Partial Public Class mFrmOracleTableUP64
         Dim iLeng As Integer
 
         SQL = " SELECT DATA_LENGTH AS LENG FROM ALL_TAB_COLUMNS "
-        SQL = SQL & " WHERE table_name = 'SYOHN' "
+        SQL = SQL & " WHERE table_name = 'SYOHNPR' "
         SQL = SQL & " AND column_name = 'KANA'"
 
         Try
@@ -219,8 +219,8 @@ Partial Public Class mFrmOracleTableUP64
 
 #Region "商品マスタ  名称60桁"
     ''' <summary>
-    ''' Same flow as the KANA check, applied to NM. Only SYOHN is measured, and its length decides
-    ''' for all three tables.
+    ''' Same flow as the KANA check, applied to NM. Only SYOHNPR, widened last, is measured, and its
+    ''' length decides for all three tables.
     ''' </summary>
     Private Function Fnc商品_名称桁数60() As Boolean
         Fnc商品_名称桁数60 = True
@@ -232,7 +232,7 @@ Partial Public Class mFrmOracleTableUP64
         Dim iLeng As Integer
 
         SQL = " SELECT DATA_LENGTH AS LENG FROM ALL_TAB_COLUMNS "
-        SQL = SQL & " WHERE table_name = 'SYOHN' "
+        SQL = SQL & " WHERE table_name = 'SYOHNPR' "
         SQL = SQL & " AND column_name = 'NM'"
 
         Try

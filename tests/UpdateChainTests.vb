@@ -94,7 +94,7 @@ Public Class UpdateChainTests
         Assert.Contains("lblTAGTR_Tenpo=店舗５桁対応完了しました。", Printed(strOut, "label"))
 
         ' IDOPR, the fourth table that the 石丸 step adds CLASS to, is a view; the steps before that alter it find theirs done.
-        FreshDatabase("ALTER TABLE SYOHN ALTER COLUMN KISETU TYPE NUMERIC(4)", "ALTER TABLE IDOPR RENAME TO IDOPR0",
+        FreshDatabase("CREATE TABLE TRTZM (KAISYA NUMERIC(3), KISETU NUMERIC(4))", "CREATE TABLE TRTZT (KAISYA NUMERIC(3))", "ALTER TABLE IDOPR RENAME TO IDOPR0",
                       "ALTER TABLE IDOPR0 ADD COLUMN SSIZE VARCHAR(10), ADD COLUMN SIMGYO NUMERIC(4)", "CREATE VIEW IDOPR AS SELECT * FROM IDOPR0")
         strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
         Assert.Contains("lblTalrarix=ＮＧ_T", Printed(strOut, "label"))
