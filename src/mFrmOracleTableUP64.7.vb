@@ -605,9 +605,8 @@ Partial Public Class mFrmOracleTableUP64
 
         Dim strSQL As String
 
-        ' Only TRTZM is probed. When it exists, TRTZT is assumed to exist too and is never checked
-        ' on its own.
-        strSQL = " SELECT KAISYA FROM TRTZM " _
+        ' TRTZT, created after TRTZM, is probed, so TRTZM exists whenever it does.
+        strSQL = " SELECT KAISYA FROM TRTZT " _
                 & " WHERE ROWNUM = 1 "
 
         Try
@@ -640,12 +639,13 @@ Partial Public Class mFrmOracleTableUP64
 
 #Region "取置明細_テーブル作成処理"
     ''' <summary>
-    ''' TRTZT is created only if TRTZM was created first. If TRTZM fails, TRTZT is not attempted.
+    ''' TRTZT is created only if TRTZM was created first, or an earlier run did. If TRTZM fails, TRTZT
+    ''' is not attempted.
     ''' </summary>
     Private Function FncTORIOKI_Create() As Boolean
         Dim blnRtn As Boolean = True
 
-        If FncTRTZM_Create() Then
+        If FncCheckColumn("TRTZM", "KAISYA") OrElse FncTRTZM_Create() Then
 
             If FncTRTZT_Create() Then
                 '_/_/_/ 処理終了
