@@ -17,9 +17,8 @@ Partial Public Class mFrmOracleTableUP64
         Dim I_num As Integer
         Dim SQL As String = ""
 
-        ' F検索 - 1 gives an upper bound of 10, so the array holds exactly the eleven names filled
-        ' below. The loop bound of 10 has to change together with F検索.
-        Dim tbl(F検索 - 1) As String
+        ' Bound 10 gives eleven entries, 0 to 10, matching the loop below.
+        Dim tbl(10) As String
         tbl(0) = "ZAITZ"
         tbl(1) = "HACYU"
         tbl(2) = "URTZM"
@@ -595,7 +594,7 @@ Partial Public Class mFrmOracleTableUP64
                 .Connection = mcnnMate
                 drdMate = mcmdMate.ExecuteReader
                 With drdMate
-                    ' When no row is returned, Leng stays 0. That differs from F実行, so the
+                    ' When no row is returned, Leng stays 0. That differs from 12, so the
                     ' widening is attempted.
                     If .Read = True Then
                         Leng = CInt(.Item("LENG"))
@@ -605,7 +604,7 @@ Partial Public Class mFrmOracleTableUP64
                 End With
                 drdMate.Close()
             End With
-            If Leng = F実行 Then
+            If Leng = 12 Then
                 Me.lblEXCHANGE_Rate.Text = "Pass"
             Else
                 blnRes = FncEXCHANGE_RATE_UpDate()

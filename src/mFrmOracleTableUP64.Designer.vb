@@ -237,7 +237,7 @@ Partial Class mFrmOracleTableUP64
         Me.SyohnPR.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.SyohnPR.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.SyohnPR.ForeColor = System.Drawing.Color.Blue
-        Me.SyohnPR.Location = New System.Drawing.Point(F実行, 100)
+        Me.SyohnPR.Location = New System.Drawing.Point(12, 100)
         Me.SyohnPR.Name = "SyohnPR"
         Me.SyohnPR.Size = New System.Drawing.Size(162, 16)
         Me.SyohnPR.TabIndex = 1
@@ -271,7 +271,7 @@ Partial Class mFrmOracleTableUP64
         Me.SyohnPR_SEQ.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.SyohnPR_SEQ.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.SyohnPR_SEQ.ForeColor = System.Drawing.Color.Blue
-        Me.SyohnPR_SEQ.Location = New System.Drawing.Point(F実行, 116)
+        Me.SyohnPR_SEQ.Location = New System.Drawing.Point(12, 116)
         Me.SyohnPR_SEQ.Name = "SyohnPR_SEQ"
         Me.SyohnPR_SEQ.Size = New System.Drawing.Size(162, 16)
         Me.SyohnPR_SEQ.TabIndex = 3
@@ -294,7 +294,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label2.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label2.ForeColor = System.Drawing.Color.Blue
-        Me.Label2.Location = New System.Drawing.Point(F実行, 132)
+        Me.Label2.Location = New System.Drawing.Point(12, 132)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(162, 16)
         Me.Label2.TabIndex = 5
@@ -317,7 +317,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label3.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label3.ForeColor = System.Drawing.Color.Blue
-        Me.Label3.Location = New System.Drawing.Point(F実行, 148)
+        Me.Label3.Location = New System.Drawing.Point(12, 148)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(162, 16)
         Me.Label3.TabIndex = 7
@@ -340,7 +340,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label4.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label4.ForeColor = System.Drawing.Color.Blue
-        Me.Label4.Location = New System.Drawing.Point(F実行, 164)
+        Me.Label4.Location = New System.Drawing.Point(12, 164)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(162, 16)
         Me.Label4.TabIndex = 9
@@ -355,7 +355,7 @@ Partial Class mFrmOracleTableUP64
         Me.lblColorSizeName.Location = New System.Drawing.Point(176, 180)
         Me.lblColorSizeName.Name = "lblColorSizeName"
         Me.lblColorSizeName.Size = New System.Drawing.Size(60, 16)
-        Me.lblColorSizeName.TabIndex = F実行
+        Me.lblColorSizeName.TabIndex = 12
         Me.lblColorSizeName.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label5
@@ -363,10 +363,10 @@ Partial Class mFrmOracleTableUP64
         Me.Label5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label5.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label5.ForeColor = System.Drawing.Color.Blue
-        Me.Label5.Location = New System.Drawing.Point(F実行, 180)
+        Me.Label5.Location = New System.Drawing.Point(12, 180)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(162, 16)
-        Me.Label5.TabIndex = F検索
+        Me.Label5.TabIndex = 11
         Me.Label5.Text = "明細(カラー・サイズ)名称項目"
         Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -386,10 +386,10 @@ Partial Class mFrmOracleTableUP64
         Me.Label6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label6.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label6.ForeColor = System.Drawing.Color.Blue
-        Me.Label6.Location = New System.Drawing.Point(F実行, 196)
+        Me.Label6.Location = New System.Drawing.Point(12, 196)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(162, 16)
-        Me.Label6.TabIndex = F担当
+        Me.Label6.TabIndex = 13
         Me.Label6.Text = "店舗(振込先)項目"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -409,7 +409,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label7.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label7.ForeColor = System.Drawing.Color.Blue
-        Me.Label7.Location = New System.Drawing.Point(F実行, 212)
+        Me.Label7.Location = New System.Drawing.Point(12, 212)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(162, 16)
         Me.Label7.TabIndex = 15
@@ -432,7 +432,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label8.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label8.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label8.ForeColor = System.Drawing.Color.Blue
-        Me.Label8.Location = New System.Drawing.Point(F実行, 244)
+        Me.Label8.Location = New System.Drawing.Point(12, 244)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(162, 16)
         Me.Label8.TabIndex = 19
@@ -455,10 +455,10 @@ Partial Class mFrmOracleTableUP64
         Me.Label10.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label10.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label10.ForeColor = System.Drawing.Color.Blue
-        Me.Label10.Location = New System.Drawing.Point(F実行, 228)
+        Me.Label10.Location = New System.Drawing.Point(12, 228)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(162, 16)
-        Me.Label10.TabIndex = F設定
+        Me.Label10.TabIndex = 17
         Me.Label10.Text = "企画ﾏｽﾀｰTable"
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -478,7 +478,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label9.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label9.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label9.ForeColor = System.Drawing.Color.Blue
-        Me.Label9.Location = New System.Drawing.Point(F実行, 276)
+        Me.Label9.Location = New System.Drawing.Point(12, 276)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(162, 16)
         Me.Label9.TabIndex = 23
@@ -501,7 +501,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label12.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label12.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label12.ForeColor = System.Drawing.Color.Blue
-        Me.Label12.Location = New System.Drawing.Point(F実行, 260)
+        Me.Label12.Location = New System.Drawing.Point(12, 260)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(162, 16)
         Me.Label12.TabIndex = 21
@@ -524,7 +524,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label14.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label14.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label14.ForeColor = System.Drawing.Color.Blue
-        Me.Label14.Location = New System.Drawing.Point(F実行, 292)
+        Me.Label14.Location = New System.Drawing.Point(12, 292)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(162, 16)
         Me.Label14.TabIndex = 25
@@ -547,7 +547,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label16.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label16.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label16.ForeColor = System.Drawing.Color.Blue
-        Me.Label16.Location = New System.Drawing.Point(F実行, 308)
+        Me.Label16.Location = New System.Drawing.Point(12, 308)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(162, 16)
         Me.Label16.TabIndex = 27
@@ -571,7 +571,7 @@ Partial Class mFrmOracleTableUP64
         Me.仕入単価値引.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.仕入単価値引.ForeColor = System.Drawing.Color.Blue
         Me.仕入単価値引.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.仕入単価値引.Location = New System.Drawing.Point(F実行, 324)
+        Me.仕入単価値引.Location = New System.Drawing.Point(12, 324)
         Me.仕入単価値引.Name = "仕入単価値引"
         Me.仕入単価値引.Size = New System.Drawing.Size(162, 16)
         Me.仕入単価値引.TabIndex = 29
@@ -595,7 +595,7 @@ Partial Class mFrmOracleTableUP64
         Me.仕入単価値引Ｔ.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.仕入単価値引Ｔ.ForeColor = System.Drawing.Color.Blue
         Me.仕入単価値引Ｔ.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.仕入単価値引Ｔ.Location = New System.Drawing.Point(F実行, 340)
+        Me.仕入単価値引Ｔ.Location = New System.Drawing.Point(12, 340)
         Me.仕入単価値引Ｔ.Name = "仕入単価値引Ｔ"
         Me.仕入単価値引Ｔ.Size = New System.Drawing.Size(162, 16)
         Me.仕入単価値引Ｔ.TabIndex = 31
@@ -618,7 +618,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label11.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label11.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label11.ForeColor = System.Drawing.Color.Blue
-        Me.Label11.Location = New System.Drawing.Point(F実行, 356)
+        Me.Label11.Location = New System.Drawing.Point(12, 356)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(162, 16)
         Me.Label11.TabIndex = 33
@@ -641,7 +641,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label13.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label13.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label13.ForeColor = System.Drawing.Color.Blue
-        Me.Label13.Location = New System.Drawing.Point(F実行, 372)
+        Me.Label13.Location = New System.Drawing.Point(12, 372)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(162, 16)
         Me.Label13.TabIndex = 35
@@ -664,7 +664,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label15.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label15.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label15.ForeColor = System.Drawing.Color.Blue
-        Me.Label15.Location = New System.Drawing.Point(F実行, 388)
+        Me.Label15.Location = New System.Drawing.Point(12, 388)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(162, 16)
         Me.Label15.TabIndex = 37
@@ -687,7 +687,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label17.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label17.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label17.ForeColor = System.Drawing.Color.Blue
-        Me.Label17.Location = New System.Drawing.Point(F実行, 404)
+        Me.Label17.Location = New System.Drawing.Point(12, 404)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(162, 16)
         Me.Label17.TabIndex = 39
@@ -710,7 +710,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label18.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label18.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label18.ForeColor = System.Drawing.Color.Blue
-        Me.Label18.Location = New System.Drawing.Point(F実行, 420)
+        Me.Label18.Location = New System.Drawing.Point(12, 420)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(162, 16)
         Me.Label18.TabIndex = 41
@@ -733,7 +733,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label19.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label19.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label19.ForeColor = System.Drawing.Color.Blue
-        Me.Label19.Location = New System.Drawing.Point(F実行, 436)
+        Me.Label19.Location = New System.Drawing.Point(12, 436)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(162, 16)
         Me.Label19.TabIndex = 43
@@ -756,7 +756,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label20.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label20.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label20.ForeColor = System.Drawing.Color.Blue
-        Me.Label20.Location = New System.Drawing.Point(F実行, 452)
+        Me.Label20.Location = New System.Drawing.Point(12, 452)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(162, 16)
         Me.Label20.TabIndex = 45
@@ -779,7 +779,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label21.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label21.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label21.ForeColor = System.Drawing.Color.Blue
-        Me.Label21.Location = New System.Drawing.Point(F実行, 468)
+        Me.Label21.Location = New System.Drawing.Point(12, 468)
         Me.Label21.Name = "Label21"
         Me.Label21.Size = New System.Drawing.Size(162, 16)
         Me.Label21.TabIndex = 47
@@ -802,7 +802,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label22.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label22.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label22.ForeColor = System.Drawing.Color.Blue
-        Me.Label22.Location = New System.Drawing.Point(F実行, 484)
+        Me.Label22.Location = New System.Drawing.Point(12, 484)
         Me.Label22.Name = "Label22"
         Me.Label22.Size = New System.Drawing.Size(162, 16)
         Me.Label22.TabIndex = 49
@@ -825,7 +825,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label23.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label23.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label23.ForeColor = System.Drawing.Color.Blue
-        Me.Label23.Location = New System.Drawing.Point(F実行, 500)
+        Me.Label23.Location = New System.Drawing.Point(12, 500)
         Me.Label23.Name = "Label23"
         Me.Label23.Size = New System.Drawing.Size(162, 16)
         Me.Label23.TabIndex = 51
@@ -848,7 +848,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label1.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label1.ForeColor = System.Drawing.Color.Blue
-        Me.Label1.Location = New System.Drawing.Point(F実行, 516)
+        Me.Label1.Location = New System.Drawing.Point(12, 516)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(162, 16)
         Me.Label1.TabIndex = 54
@@ -871,7 +871,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label25.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label25.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label25.ForeColor = System.Drawing.Color.Blue
-        Me.Label25.Location = New System.Drawing.Point(F実行, 532)
+        Me.Label25.Location = New System.Drawing.Point(12, 532)
         Me.Label25.Name = "Label25"
         Me.Label25.Size = New System.Drawing.Size(162, 16)
         Me.Label25.TabIndex = 55
@@ -894,7 +894,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label26.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label26.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label26.ForeColor = System.Drawing.Color.Blue
-        Me.Label26.Location = New System.Drawing.Point(F実行, 548)
+        Me.Label26.Location = New System.Drawing.Point(12, 548)
         Me.Label26.Name = "Label26"
         Me.Label26.Size = New System.Drawing.Size(162, 16)
         Me.Label26.TabIndex = 57
@@ -917,7 +917,7 @@ Partial Class mFrmOracleTableUP64
         Me.Label27.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Label27.Font = New System.Drawing.Font("MS UI Gothic", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label27.ForeColor = System.Drawing.Color.Blue
-        Me.Label27.Location = New System.Drawing.Point(F実行, 564)
+        Me.Label27.Location = New System.Drawing.Point(12, 564)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(162, 16)
         Me.Label27.TabIndex = 59
