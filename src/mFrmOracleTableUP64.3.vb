@@ -444,28 +444,21 @@ Partial Public Class mFrmOracleTableUP64
 
     ''' <summary>
     ''' Runs one statement on the shared mcmdMate inside mtrnOracle, which the caller must have
-    ''' begun. cmdWrite is only another reference to mcmdMate. Any exception is logged together with
-    ''' the SQL and returns False.
+    ''' begun. Any exception is logged together with the SQL and returns False.
     ''' </summary>
     Private Function FncSQL_write_Exec(strSQL As String) As Boolean
         Dim blnReturn As Boolean
-        Dim cmdWrite As Oracle.DataAccess.Client.OracleCommand
 
         blnReturn = True
         Try
-            cmdWrite = mcmdMate
-            With cmdWrite
+            With mcmdMate
                 .CommandType = CommandType.Text
                 .CommandText = strSQL
                 .Connection = mcnnMate
             End With
-            cmdWrite = Nothing
 
             mcmdMate.Transaction = mtrnOracle
-            Dim intTotal As Integer
-            intTotal = mcmdMate.ExecuteNonQuery
-
-            blnReturn = True
+            mcmdMate.ExecuteNonQuery()
 
         Catch ex As Exception
             'ERR
