@@ -668,7 +668,7 @@ Partial Public Class mFrmOracleTableUP64
 
         'HINWARI MAKER存在チェック
         '-------------------------
-        If FncHINWANM_MAKER_Check() = True Then
+        If FncHINWARI_MAKER_Check() = True Then
 
             '画面表示(すぐに)
             Me.Refresh()
@@ -686,7 +686,7 @@ Partial Public Class mFrmOracleTableUP64
     '========================================================================================
     ' HINWARITable MAKER存在チェック
     '========================================================================================
-    Private Function FncHINWANM_MAKER_Check() As Boolean
+    Private Function FncHINWARI_MAKER_Check() As Boolean
 
         Dim blnRtn As Boolean = True
         Dim strSQL As String = " SELECT MAKER FROM HINWARI WHERE ROWNUM = 1 "
@@ -711,7 +711,7 @@ Partial Public Class mFrmOracleTableUP64
             'トランザクションスタート
             mtrnOracle = mcnnMate.BeginTransaction
 
-            If FncHINWANM_MAKER_ADD() Then
+            If FncHINWARI_MAKER_ADD() Then
                 lblHINWARI_Maker.Text = "ＯＫ"
 
                 mtrnOracle.Commit()
@@ -736,7 +736,7 @@ Partial Public Class mFrmOracleTableUP64
     '========================================================================================
     'インデックスを外しコメントをおとし追加しないけない
     '========================================================================================
-    Private Function FncHINWANM_MAKER_ADD() As Boolean
+    Private Function FncHINWARI_MAKER_ADD() As Boolean
 
         Dim blnRtn As Boolean = True
         Dim strSQL As String = ""
@@ -1076,7 +1076,7 @@ Partial Public Class mFrmOracleTableUP64
         strSQL = strSQL & "    PGMID                    VARCHAR2(10)         , "
         strSQL = strSQL & "    TAISYO                   NUMBER(1,0)          , "
         strSQL = strSQL & "CONSTRAINT PK_HINWARI "
-        ' This key has no MAKER. FncHINWANM_MAKER_ADD rebuilds it as (KAISYA, TENPO, CD, MAKER,
+        ' This key has no MAKER. FncHINWARI_MAKER_ADD rebuilds it as (KAISYA, TENPO, CD, MAKER,
         ' HINBAN).
         strSQL = strSQL & "    PRIMARY KEY (KAISYA,TENPO,CD,HINBAN) "
         strSQL = strSQL & "    USING INDEX TABLESPACE MATE_INDX "
