@@ -23,10 +23,10 @@ Partial Public Class mFrmOracleTableUP64
     ''' Columns already added stay, since each ALTER commits on its own, so a second run after a
     ''' partial one fails at HUKIN1, which then already exists.
     ''' </summary>
-    Private Function FncsYOHNPR_HUKIN_Create() As Boolean
+    Private Function FncSYOHNPR_HUKIN_Create() As Boolean
         Dim strQUERY As String
 
-        FncsYOHNPR_HUKIN_Create = True
+        FncSYOHNPR_HUKIN_Create = True
 
         ' NUMBER(11,2) holds 9 digits before the point and 2 after, 999999999.99 at most. DEFAULT
         ' 0 gives rows already in the table 0 when the column is added.
@@ -90,64 +90,64 @@ Partial Public Class mFrmOracleTableUP64
                                                                                     ' at the start stands.
                                                                                     If FncSQL_write_Exec(strQUERY) Then
                                                                                     Else
-                                                                                        FncsYOHNPR_HUKIN_Create = False
+                                                                                        FncSYOHNPR_HUKIN_Create = False
                                                                                     End If
                                                                                 Else
-                                                                                    FncsYOHNPR_HUKIN_Create = False
+                                                                                    FncSYOHNPR_HUKIN_Create = False
                                                                                 End If
                                                                             Else
-                                                                                FncsYOHNPR_HUKIN_Create = False
+                                                                                FncSYOHNPR_HUKIN_Create = False
                                                                             End If
                                                                         Else
-                                                                            FncsYOHNPR_HUKIN_Create = False
+                                                                            FncSYOHNPR_HUKIN_Create = False
                                                                         End If
                                                                     Else
-                                                                        FncsYOHNPR_HUKIN_Create = False
+                                                                        FncSYOHNPR_HUKIN_Create = False
                                                                     End If
                                                                 Else
-                                                                    FncsYOHNPR_HUKIN_Create = False
+                                                                    FncSYOHNPR_HUKIN_Create = False
                                                                 End If
                                                             Else
-                                                                FncsYOHNPR_HUKIN_Create = False
+                                                                FncSYOHNPR_HUKIN_Create = False
                                                             End If
                                                         Else
-                                                            FncsYOHNPR_HUKIN_Create = False
+                                                            FncSYOHNPR_HUKIN_Create = False
                                                         End If
                                                     Else
-                                                        FncsYOHNPR_HUKIN_Create = False
+                                                        FncSYOHNPR_HUKIN_Create = False
                                                     End If
                                                 Else
-                                                    FncsYOHNPR_HUKIN_Create = False
+                                                    FncSYOHNPR_HUKIN_Create = False
                                                 End If
                                             Else
-                                                FncsYOHNPR_HUKIN_Create = False
+                                                FncSYOHNPR_HUKIN_Create = False
                                             End If
                                         Else
-                                            FncsYOHNPR_HUKIN_Create = False
+                                            FncSYOHNPR_HUKIN_Create = False
                                         End If
                                     Else
-                                        FncsYOHNPR_HUKIN_Create = False
+                                        FncSYOHNPR_HUKIN_Create = False
                                     End If
                                 Else
-                                    FncsYOHNPR_HUKIN_Create = False
+                                    FncSYOHNPR_HUKIN_Create = False
                                 End If
                             Else
-                                FncsYOHNPR_HUKIN_Create = False
+                                FncSYOHNPR_HUKIN_Create = False
                             End If
                         Else
-                            FncsYOHNPR_HUKIN_Create = False
+                            FncSYOHNPR_HUKIN_Create = False
                         End If
                     Else
-                        FncsYOHNPR_HUKIN_Create = False
+                        FncSYOHNPR_HUKIN_Create = False
                     End If
                 Else
-                    FncsYOHNPR_HUKIN_Create = False
+                    FncSYOHNPR_HUKIN_Create = False
                 End If
             Else
-                FncsYOHNPR_HUKIN_Create = False
+                FncSYOHNPR_HUKIN_Create = False
             End If
         Else
-            FncsYOHNPR_HUKIN_Create = False
+            FncSYOHNPR_HUKIN_Create = False
         End If
     End Function
     ''' <summary>

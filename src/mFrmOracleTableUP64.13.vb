@@ -279,7 +279,7 @@ Partial Public Class mFrmOracleTableUP64
             Me.lblExChange.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
-            If Fncexchange_Create() = True Then
+            If FncExChange_Create() = True Then
                 Me.lblExChange.Text = "ＯＫ"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "為替マスターを新規OK")
@@ -291,7 +291,7 @@ Partial Public Class mFrmOracleTableUP64
         End Try
         Return blnRes
     End Function
-    Private Function Fncexchange_Create() As Boolean
+    Private Function FncExChange_Create() As Boolean
         Dim blnRes As Boolean = True
         Dim SQL As String = ""
 

@@ -148,7 +148,7 @@ Partial Public Class mFrmOracleTableUP64
 
         ' This returns True unless the table step fails. On True, the label already shows Pass or
         ' ＯＫ.
-        If Fncvvwebha_TABLE() Then
+        If FncVVWEBHA_TABLE() Then
         Else
             Return False
         End If
@@ -158,8 +158,8 @@ Partial Public Class mFrmOracleTableUP64
     ''' ＶＶWEBHA新規作成
     ''' </summary>
     ''' <returns>True:正常 , False:異常</returns>
-    Private Function Fncvvwebha_TABLE() As Boolean
-        Fncvvwebha_TABLE = True
+    Private Function FncVVWEBHA_TABLE() As Boolean
+        FncVVWEBHA_TABLE = True
         Dim strSQL As String
         ' This is the same one-row probe as for P_TNDER: success means the table exists, and any
         ' exception leads to creation.

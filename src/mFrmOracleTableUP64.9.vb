@@ -975,11 +975,11 @@ Partial Public Class mFrmOracleTableUP64
             lblHUkin_SYOHNPR.Text = "Pass"
         Catch oExcept As Exception
 
-            ' The columns for SYOHNPR are added by FncsYOHNPR_HUKIN_Create. Its result decides
+            ' The columns for SYOHNPR are added by FncSYOHNPR_HUKIN_Create. Its result decides
             ' between ＯＫ with a log entry and ＮＧ.
             mtrnOracle = mcnnMate.BeginTransaction
 
-            If FncsYOHNPR_HUKIN_Create() = True Then
+            If FncSYOHNPR_HUKIN_Create() = True Then
                 lblHUkin_SYOHNPR.Text = "ＯＫ"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 商品履歴関係　販売価格１０をTABLEに追加OK")
