@@ -263,11 +263,11 @@ Partial Public Class mFrmOracleTableUP64
 
         Select Case w_result
             Case Enum顧客_売掛残_備考２.作成
-                Me.lblKFM_Add_URIZAN_MEMO2.Text = "ＯＫ"
+                Me.lblKMF_Add_URIZAN_MEMO2.Text = "ＯＫ"
             Case Enum顧客_売掛残_備考２.作成済
-                Me.lblKFM_Add_URIZAN_MEMO2.Text = "Pass"
+                Me.lblKMF_Add_URIZAN_MEMO2.Text = "Pass"
             Case Enum顧客_売掛残_備考２.失敗
-                Me.lblKFM_Add_URIZAN_MEMO2.Text = "ＮＧ"
+                Me.lblKMF_Add_URIZAN_MEMO2.Text = "ＮＧ"
                 Fnc顧客_売掛残_備考２追加 = False
         End Select
     End Function
@@ -466,16 +466,16 @@ Partial Public Class mFrmOracleTableUP64
             End With
             drdMate = mcmdMate.ExecuteReader
             drdMate.Close()
-            lblKFMSUB_CREATE.Text = "Pass"
+            lblKMFSUB_CREATE.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
             If FncKMFSUB_Create() = True Then
-                lblKFMSUB_CREATE.Text = "ＯＫ"
+                lblKMFSUB_CREATE.Text = "ＯＫ"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , 顧客サブTABLEを新規OK")
             Else
                 mtrnOracle.Rollback()
-                lblKFMSUB_CREATE.Text = "ＮＧ"
+                lblKMFSUB_CREATE.Text = "ＮＧ"
                 FncKMFSUB_Check = False
                 Exit Function
             End If

@@ -47,11 +47,11 @@ Partial Class mFrmOracleTableUP64
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents lblURTZM_SENDFLAG As System.Windows.Forms.Label
     Friend WithEvents Label18 As System.Windows.Forms.Label
-    Friend WithEvents TRGTR_CM As System.Windows.Forms.Label
+    Friend WithEvents TAGTR_CM As System.Windows.Forms.Label
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents lblTAGTR_Tenpo As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
-    Friend WithEvents lblHINBANTRGTR_30 As System.Windows.Forms.Label
+    Friend WithEvents lblHINBANTAGTR_30 As System.Windows.Forms.Label
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents lblHINWARI As System.Windows.Forms.Label
     Friend WithEvents Label22 As System.Windows.Forms.Label

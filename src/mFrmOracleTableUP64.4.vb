@@ -414,16 +414,16 @@ Partial Public Class mFrmOracleTableUP64
             mcmdMate.Connection = mcnnMate
             drdMate = mcmdMate.ExecuteReader()
             drdMate.Close()
-            lblvvwebre.Text = "Pass"
+            lblVVWEBRE.Text = "Pass"
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction
             If FncVVWEBRE_Table_Create() Then
-                lblvvwebre.Text = "ＯＫ"
+                lblVVWEBRE.Text = "ＯＫ"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , VV WEB-EDI 返品(VVWEBRE)TABLEを新規OK")
             Else
                 mtrnOracle.Rollback()
-                lblvvwebre.Text = "ＮＧ"
+                lblVVWEBRE.Text = "ＮＧ"
                 Return False
             End If
         End Try

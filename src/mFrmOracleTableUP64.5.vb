@@ -594,19 +594,19 @@ Partial Public Class mFrmOracleTableUP64
             End With
             drdMate = mcmdMate.ExecuteReader
             drdMate.Close()
-            TRGTR_CM.Text = "Pass"
+            TAGTR_CM.Text = "Pass"
 
         Catch ex As Exception
             mtrnOracle = mcnnMate.BeginTransaction()
 
             If FncタグＴＲ_CM追加_Go() = True Then
-                TRGTR_CM.Text = "ＯＫ"
+                TAGTR_CM.Text = "ＯＫ"
                 mtrnOracle.Commit()
                 gobjCommDB.psbログ出力(gstrPGMID & " , " & "タグＴＲにコメントを作成しました。")
 
             Else
                 mtrnOracle.Rollback()
-                TRGTR_CM.Text = "ＮＧ"
+                TAGTR_CM.Text = "ＮＧ"
                 Return False
             End If
         End Try

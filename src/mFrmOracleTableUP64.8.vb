@@ -591,7 +591,7 @@ Partial Public Class mFrmOracleTableUP64
             ' A length under 30 leads to the MODIFY to VARCHAR2(30).
             If WK_LENG >= 30 Then
 
-                lblHINBANTRGTR_30.Text = "Pass"
+                lblHINBANTAGTR_30.Text = "Pass"
 
                 Return blnRtn
 
@@ -604,7 +604,7 @@ Partial Public Class mFrmOracleTableUP64
 
         Catch ex As Exception
 
-            lblHINBANTRGTR_30.Text = "HINBAN　テーブルエラーです。"
+            lblHINBANTAGTR_30.Text = "HINBAN　テーブルエラーです。"
 
             blnRtn = False
 
@@ -652,9 +652,9 @@ Partial Public Class mFrmOracleTableUP64
         End If
 
         If blnRtn = True Then
-            lblHINBANTRGTR_30.Text = "品番名称・ＪＡＮ名称　３０桁対応しました。"
+            lblHINBANTAGTR_30.Text = "品番名称・ＪＡＮ名称　３０桁対応しました。"
             ' Refreshing just this label shows the message without repainting the whole form.
-            lblHINBANTRGTR_30.Refresh()
+            lblHINBANTAGTR_30.Refresh()
         End If
 
         Return blnRtn

@@ -51,11 +51,11 @@ Partial Class mFrmOracleTableUP64
         Me.Label17 = New System.Windows.Forms.Label
         Me.lblURTZM_SENDFLAG = New System.Windows.Forms.Label
         Me.Label18 = New System.Windows.Forms.Label
-        Me.TRGTR_CM = New System.Windows.Forms.Label
+        Me.TAGTR_CM = New System.Windows.Forms.Label
         Me.Label19 = New System.Windows.Forms.Label
         Me.lblTAGTR_Tenpo = New System.Windows.Forms.Label
         Me.Label20 = New System.Windows.Forms.Label
-        Me.lblHINBANTRGTR_30 = New System.Windows.Forms.Label
+        Me.lblHINBANTAGTR_30 = New System.Windows.Forms.Label
         Me.Label21 = New System.Windows.Forms.Label
         Me.lblHINWARI = New System.Windows.Forms.Label
         Me.Label22 = New System.Windows.Forms.Label
@@ -133,7 +133,7 @@ Partial Class mFrmOracleTableUP64
         Me.lblSyohn_Memo = New System.Windows.Forms.Label
         Me.lblVVWEBSE = New System.Windows.Forms.Label
         Me.Label59 = New System.Windows.Forms.Label
-        Me.lblvvwebre = New System.Windows.Forms.Label
+        Me.lblVVWEBRE = New System.Windows.Forms.Label
         Me.Label60 = New System.Windows.Forms.Label
         Me.lbl仕入明細売価桁数拡張 = New System.Windows.Forms.Label
         Me.Label61 = New System.Windows.Forms.Label
@@ -144,9 +144,9 @@ Partial Class mFrmOracleTableUP64
         Me.lblKAURKAN = New System.Windows.Forms.Label
         Me.Label64 = New System.Windows.Forms.Label
         Me.Label58 = New System.Windows.Forms.Label
-        Me.lblKFM_Add_URIZAN_MEMO2 = New System.Windows.Forms.Label
+        Me.lblKMF_Add_URIZAN_MEMO2 = New System.Windows.Forms.Label
         Me.Label65 = New System.Windows.Forms.Label
-        Me.lblKFMSUB_CREATE = New System.Windows.Forms.Label
+        Me.lblKMFSUB_CREATE = New System.Windows.Forms.Label
         Me.lblPosAction = New System.Windows.Forms.Label
         Me.Label67 = New System.Windows.Forms.Label
         Me.lblPosFSC1 = New System.Windows.Forms.Label
@@ -717,16 +717,16 @@ Partial Class mFrmOracleTableUP64
         Me.Label18.Text = "売上明細送信フラグ追加"
         Me.Label18.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'TRGTR_CM
+        'TAGTR_CM
         '
-        Me.TRGTR_CM.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.TRGTR_CM.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TRGTR_CM.ForeColor = System.Drawing.Color.OrangeRed
-        Me.TRGTR_CM.Location = New System.Drawing.Point(176, 436)
-        Me.TRGTR_CM.Name = "TRGTR_CM"
-        Me.TRGTR_CM.Size = New System.Drawing.Size(60, 16)
-        Me.TRGTR_CM.TabIndex = 44
-        Me.TRGTR_CM.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.TAGTR_CM.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.TAGTR_CM.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TAGTR_CM.ForeColor = System.Drawing.Color.OrangeRed
+        Me.TAGTR_CM.Location = New System.Drawing.Point(176, 436)
+        Me.TAGTR_CM.Name = "TAGTR_CM"
+        Me.TAGTR_CM.Size = New System.Drawing.Size(60, 16)
+        Me.TAGTR_CM.TabIndex = 44
+        Me.TAGTR_CM.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label19
         '
@@ -763,16 +763,16 @@ Partial Class mFrmOracleTableUP64
         Me.Label20.Text = "タグTR　店舗 3,0>5.0"
         Me.Label20.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lblHINBANTRGTR_30
+        'lblHINBANTAGTR_30
         '
-        Me.lblHINBANTRGTR_30.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.lblHINBANTRGTR_30.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblHINBANTRGTR_30.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblHINBANTRGTR_30.Location = New System.Drawing.Point(176, 468)
-        Me.lblHINBANTRGTR_30.Name = "lblHINBANTRGTR_30"
-        Me.lblHINBANTRGTR_30.Size = New System.Drawing.Size(60, 16)
-        Me.lblHINBANTRGTR_30.TabIndex = 48
-        Me.lblHINBANTRGTR_30.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblHINBANTAGTR_30.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.lblHINBANTAGTR_30.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblHINBANTAGTR_30.ForeColor = System.Drawing.Color.OrangeRed
+        Me.lblHINBANTAGTR_30.Location = New System.Drawing.Point(176, 468)
+        Me.lblHINBANTAGTR_30.Name = "lblHINBANTAGTR_30"
+        Me.lblHINBANTAGTR_30.Size = New System.Drawing.Size(60, 16)
+        Me.lblHINBANTAGTR_30.TabIndex = 48
+        Me.lblHINBANTAGTR_30.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label21
         '
@@ -1652,16 +1652,16 @@ Partial Class mFrmOracleTableUP64
         Me.Label59.Text = "VV WEB-EDI 請求"
         Me.Label59.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lblvvwebre
+        'lblVVWEBRE
         '
-        Me.lblvvwebre.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.lblvvwebre.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblvvwebre.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblvvwebre.Location = New System.Drawing.Point(640, 130)
-        Me.lblvvwebre.Name = "lblvvwebre"
-        Me.lblvvwebre.Size = New System.Drawing.Size(60, 16)
-        Me.lblvvwebre.TabIndex = 126
-        Me.lblvvwebre.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblVVWEBRE.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.lblVVWEBRE.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblVVWEBRE.ForeColor = System.Drawing.Color.OrangeRed
+        Me.lblVVWEBRE.Location = New System.Drawing.Point(640, 130)
+        Me.lblVVWEBRE.Name = "lblVVWEBRE"
+        Me.lblVVWEBRE.Size = New System.Drawing.Size(60, 16)
+        Me.lblVVWEBRE.TabIndex = 126
+        Me.lblVVWEBRE.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label60
         '
@@ -1779,16 +1779,16 @@ Partial Class mFrmOracleTableUP64
         Me.Label58.Text = "顧客マスタ　売掛残、備考２追加"
         Me.Label58.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lblKFM_Add_URIZAN_MEMO2
+        'lblKMF_Add_URIZAN_MEMO2
         '
-        Me.lblKFM_Add_URIZAN_MEMO2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.lblKFM_Add_URIZAN_MEMO2.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblKFM_Add_URIZAN_MEMO2.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblKFM_Add_URIZAN_MEMO2.Location = New System.Drawing.Point(640, 210)
-        Me.lblKFM_Add_URIZAN_MEMO2.Name = "lblKFM_Add_URIZAN_MEMO2"
-        Me.lblKFM_Add_URIZAN_MEMO2.Size = New System.Drawing.Size(60, 16)
-        Me.lblKFM_Add_URIZAN_MEMO2.TabIndex = 134
-        Me.lblKFM_Add_URIZAN_MEMO2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblKMF_Add_URIZAN_MEMO2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.lblKMF_Add_URIZAN_MEMO2.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblKMF_Add_URIZAN_MEMO2.ForeColor = System.Drawing.Color.OrangeRed
+        Me.lblKMF_Add_URIZAN_MEMO2.Location = New System.Drawing.Point(640, 210)
+        Me.lblKMF_Add_URIZAN_MEMO2.Name = "lblKMF_Add_URIZAN_MEMO2"
+        Me.lblKMF_Add_URIZAN_MEMO2.Size = New System.Drawing.Size(60, 16)
+        Me.lblKMF_Add_URIZAN_MEMO2.TabIndex = 134
+        Me.lblKMF_Add_URIZAN_MEMO2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label65
         '
@@ -1802,16 +1802,16 @@ Partial Class mFrmOracleTableUP64
         Me.Label65.Text = "顧客サブマスタ 新規作成"
         Me.Label65.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'lblKFMSUB_CREATE
+        'lblKMFSUB_CREATE
         '
-        Me.lblKFMSUB_CREATE.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.lblKFMSUB_CREATE.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblKFMSUB_CREATE.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblKFMSUB_CREATE.Location = New System.Drawing.Point(640, 226)
-        Me.lblKFMSUB_CREATE.Name = "lblKFMSUB_CREATE"
-        Me.lblKFMSUB_CREATE.Size = New System.Drawing.Size(60, 16)
-        Me.lblKFMSUB_CREATE.TabIndex = 134
-        Me.lblKFMSUB_CREATE.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblKMFSUB_CREATE.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.lblKMFSUB_CREATE.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblKMFSUB_CREATE.ForeColor = System.Drawing.Color.OrangeRed
+        Me.lblKMFSUB_CREATE.Location = New System.Drawing.Point(640, 226)
+        Me.lblKMFSUB_CREATE.Name = "lblKMFSUB_CREATE"
+        Me.lblKMFSUB_CREATE.Size = New System.Drawing.Size(60, 16)
+        Me.lblKMFSUB_CREATE.TabIndex = 134
+        Me.lblKMFSUB_CREATE.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lblPosAction
         '
@@ -2371,8 +2371,8 @@ Partial Class mFrmOracleTableUP64
         Me.Controls.Add(Me.lblPosFSCS)
         Me.Controls.Add(Me.lblPosAction)
         Me.Controls.Add(Me.Label67)
-        Me.Controls.Add(Me.lblKFMSUB_CREATE)
-        Me.Controls.Add(Me.lblKFM_Add_URIZAN_MEMO2)
+        Me.Controls.Add(Me.lblKMFSUB_CREATE)
+        Me.Controls.Add(Me.lblKMF_Add_URIZAN_MEMO2)
         Me.Controls.Add(Me.lblKAURKAN)
         Me.Controls.Add(Me.Label65)
         Me.Controls.Add(Me.Label58)
@@ -2383,7 +2383,7 @@ Partial Class mFrmOracleTableUP64
         Me.Controls.Add(Me.Label62)
         Me.Controls.Add(Me.lbl仕入明細売価桁数拡張)
         Me.Controls.Add(Me.Label61)
-        Me.Controls.Add(Me.lblvvwebre)
+        Me.Controls.Add(Me.lblVVWEBRE)
         Me.Controls.Add(Me.Label60)
         Me.Controls.Add(Me.lblVVWEBSE)
         Me.Controls.Add(Me.Label59)
@@ -2461,11 +2461,11 @@ Partial Class mFrmOracleTableUP64
         Me.Controls.Add(Me.Label23)
         Me.Controls.Add(Me.lblHINWARI)
         Me.Controls.Add(Me.Label22)
-        Me.Controls.Add(Me.lblHINBANTRGTR_30)
+        Me.Controls.Add(Me.lblHINBANTAGTR_30)
         Me.Controls.Add(Me.Label21)
         Me.Controls.Add(Me.lblTAGTR_Tenpo)
         Me.Controls.Add(Me.Label20)
-        Me.Controls.Add(Me.TRGTR_CM)
+        Me.Controls.Add(Me.TAGTR_CM)
         Me.Controls.Add(Me.Label19)
         Me.Controls.Add(Me.lblURTZM_SENDFLAG)
         Me.Controls.Add(Me.Label18)

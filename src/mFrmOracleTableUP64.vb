@@ -53,7 +53,7 @@ Partial Public Class mFrmOracleTableUP64
     Friend WithEvents lblSyohn_Memo As System.Windows.Forms.Label
     Friend WithEvents lblVVWEBSE As System.Windows.Forms.Label
     Friend WithEvents Label59 As System.Windows.Forms.Label
-    Friend WithEvents lblvvwebre As System.Windows.Forms.Label
+    Friend WithEvents lblVVWEBRE As System.Windows.Forms.Label
     Friend WithEvents Label60 As System.Windows.Forms.Label
     Friend WithEvents lbl仕入明細売価桁数拡張 As System.Windows.Forms.Label
     Friend WithEvents Label61 As System.Windows.Forms.Label
@@ -64,9 +64,9 @@ Partial Public Class mFrmOracleTableUP64
     Friend WithEvents lblKAURKAN As System.Windows.Forms.Label
     Friend WithEvents Label64 As System.Windows.Forms.Label
     Friend WithEvents Label58 As System.Windows.Forms.Label
-    Friend WithEvents lblKFM_Add_URIZAN_MEMO2 As System.Windows.Forms.Label
+    Friend WithEvents lblKMF_Add_URIZAN_MEMO2 As System.Windows.Forms.Label
     Friend WithEvents Label65 As System.Windows.Forms.Label
-    Friend WithEvents lblKFMSUB_CREATE As System.Windows.Forms.Label
+    Friend WithEvents lblKMFSUB_CREATE As System.Windows.Forms.Label
     Friend WithEvents lblPosAction As System.Windows.Forms.Label
     Friend WithEvents Label67 As System.Windows.Forms.Label
     Friend WithEvents lblPosFSC1 As System.Windows.Forms.Label

@@ -90,7 +90,7 @@ Public Class UpdateChainTests
         FreshDatabase("ALTER TABLE HINBAN DROP COLUMN NM", "ALTER TABLE HINBAN ADD COLUMN NM NUMERIC(20)")
         WriteSettings(Sub(ini) Return)
         Dim strOut As String = RunWindow("key F12", "answer Yes", "print labels", "key F1")
-        Assert.Contains("lblHINBANTRGTR_30=HINBAN　テーブルエラーです。", Printed(strOut, "label"))
+        Assert.Contains("lblHINBANTAGTR_30=HINBAN　テーブルエラーです。", Printed(strOut, "label"))
         Assert.Contains("lblTAGTR_Tenpo=店舗５桁対応完了しました。", Printed(strOut, "label"))
 
         ' IDOPR, the fourth table that the 石丸 step adds CLASS to, is a view; the steps before that alter it find theirs done.
@@ -103,7 +103,7 @@ Public Class UpdateChainTests
         ' KMF is a view, so its two columns fail; SKMF's, added after them, do not hide that. The steps before find theirs done.
         FreshDatabase("ALTER TABLE KMF RENAME TO KMF0", "CREATE VIEW KMF AS SELECT * FROM KMF0", "ALTER TABLE SKMF ADD COLUMN PASSWORD VARCHAR(10), ADD COLUMN RPOINT NUMERIC(9)")
         strOut = RunWindow("key F12", "answer Yes", "print labels", "key F1")
-        Assert.Contains("lblKFM_Add_URIZAN_MEMO2=ＮＧ", Printed(strOut, "label"))
+        Assert.Contains("lblKMF_Add_URIZAN_MEMO2=ＮＧ", Printed(strOut, "label"))
     End Sub
 
     <Fact>
