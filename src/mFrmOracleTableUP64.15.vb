@@ -16,10 +16,10 @@ Partial Public Class mFrmOracleTableUP64
         ' FSTENKANA, the last column added, is probed, so this step counts as done once all four
         ' exist. Any exception from the probe leads into the Catch and the create path, not only
         ' a missing column.
-        Const subJHSNAME As String = " SELECT FSTENKANA FROM TENPO WHERE ROWNUM = 1 "
+        Const subTENPO_FSTENKANA As String = " SELECT FSTENKANA FROM TENPO WHERE ROWNUM = 1 "
         Try
             With mcmdMate
-                .CommandText = subJHSNAME
+                .CommandText = subTENPO_FSTENKANA
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
@@ -87,10 +87,10 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc銀行振込用追加_SITZT() As Boolean
         Fnc銀行振込用追加_SITZT = True
 
-        Const subJHSNAME As String = " SELECT SENDFLAG FROM SITZT WHERE ROWNUM = 1 "
+        Const subSITZT_SENDFLAG As String = " SELECT SENDFLAG FROM SITZT WHERE ROWNUM = 1 "
         Try
             With mcmdMate
-                .CommandText = subJHSNAME
+                .CommandText = subSITZT_SENDFLAG
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
@@ -139,11 +139,11 @@ Partial Public Class mFrmOracleTableUP64
         Dim w_column_len As Integer
         ' DATA_PRECISION is the declared digit count, e.g. 5 for NUMBER(5) or 3 for NUMBER(3). If
         ' no row matches, w_column_len stays 0 and the update is attempted.
-        Const subKMF_PID As String = "SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SKMF' AND column_name = 'BKKUBN'"
+        Const subSKMF_BKKUBN As String = "SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'SKMF' AND column_name = 'BKKUBN'"
 
         Try
             With mcmdMate
-                .CommandText = subKMF_PID
+                .CommandText = subSKMF_BKKUBN
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()
@@ -386,10 +386,10 @@ Partial Public Class mFrmOracleTableUP64
     Private Function Fnc顧客_累積ポイント追加() As Boolean
         Fnc顧客_累積ポイント追加 = True
 
-        Const subKMF_PID As String = " SELECT RPOINT FROM SKMF WHERE ROWNUM = 1 "
+        Const subKMF_RPOINT As String = " SELECT RPOINT FROM SKMF WHERE ROWNUM = 1 "
         Try
             With mcmdMate
-                .CommandText = subKMF_PID
+                .CommandText = subKMF_RPOINT
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
@@ -458,10 +458,10 @@ Partial Public Class mFrmOracleTableUP64
 
         ' The probe reads at most one row. Any error, such as KMFSUB not existing, is taken as
         ' "create it".
-        Const subKMF_PID As String = " SELECT KAISYA FROM KMFSUB  WHERE ROWNUM = 1 "
+        Const subKMFSUB_Check As String = " SELECT KAISYA FROM KMFSUB  WHERE ROWNUM = 1 "
         Try
             With mcmdMate
-                .CommandText = subKMF_PID
+                .CommandText = subKMFSUB_Check
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader
@@ -785,10 +785,10 @@ Partial Public Class mFrmOracleTableUP64
         ' A precision of 5 means the column was already widened. NUMBER(3), for example, returns 3
         ' and triggers the MODIFY. Raising precision is allowed on a filled column, unlike the
         ' reduction done for BKKUBN.
-        Const subKMF_PID As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'HACYU' AND column_name = 'TENPO'"
+        Const subHACYU_TENPO As String = " SELECT DATA_PRECISION AS LENG FROM ALL_TAB_COLUMNS WHERE table_name = 'HACYU' AND column_name = 'TENPO'"
         Try
             With mcmdMate
-                .CommandText = subKMF_PID
+                .CommandText = subHACYU_TENPO
                 .Connection = mcnnMate
             End With
             drdMate = mcmdMate.ExecuteReader()
